@@ -3,15 +3,6 @@ Imports System
 Partial Friend NotInheritable Class AnyToolsDlg
     Inherits System.Windows.Forms.Form
 
-    Const LENGTH_VALUES As String = "Kilometer(s)|Meter(s)|Decimeter(s)|Centimeter(s)" & _
-                                    "|Millimeter(s)|Statute Mile(s)|Yard(s)|Feet|Inches"
-    Const MASS_VALUES As String = "Kilogram(s)|Gram(s)|Milligram(s)|Metric Tonne(s)" & _
-                                  "|Short Ton(s)|Pound(s)|Ounce(s)"
-    Const VOLUME_VALUES As String = "Liter(s)|Milliliter(s)|Cubic Centimeter(s)" & _
-                                    "|Cubic Decimeter(s)|Quart(s)|Pint(s)|Gallon(s)" & _
-                                    "|Cup(s)|Cubic Feet|Fluid Ounce(s)|Cubic Inch(es)"
-    Const SPEED_VALUES As String = "Kilometers/Hour|Miles/Hour|Meters/Hour|Meters/Second" & _
-                                   "|Feet/Hour"
 
     ''' <summary>
     ''' Builds the text amortization schedule into strDataValue from the loan fields, the totals and
