@@ -567,9 +567,9 @@ Partial Friend NotInheritable Class AnyToolsDlg
 
                 ' adjust amount of remaining principal left to pay 
                 dblRemainingPrincipal -= dblPrincipal
-                ' adjust if paid off
-                If dblRemainingPrincipal < 0 Then
-                    ' reduce the last principal payment amount to bring the monthly payment total to what it was meant to be.
+                ' adjust if paid off, or on the last payment
+                If dblRemainingPrincipal < 0 OrElse i = (strAmortization.GetUpperBound(0) - 1) Then
+                    ' adjust the last principal payment amount to bring the monthly payment total to what it was meant to be.
                     dblPrincipal -= (dblRemainingPrincipal * -1)
                     ' set the dblRemainingPrincipal to 0 since it is paid in full
                     dblRemainingPrincipal = 0

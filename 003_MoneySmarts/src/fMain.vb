@@ -477,7 +477,7 @@ Public Class fMain
                 curPrincipal = curPrincipal - allPrincipal
 
                 'Do some 'correcting' for those pesky fractions of pennies...
-                If (curPrincipal < 0) Then
+                If (curPrincipal < 0 OrElse curMonth = amortAry.GetUpperBound(0) - 1) Then
                     'Then the last Principal payment is just the ending balance
                     allPrincipal = allPrincipal - (curPrincipal * -1)
                     curPrincipal = 0
