@@ -35,7 +35,7 @@ Public NotInheritable Class Dialogs
 
     ''' <summary>Clicks the visible button whose text is given (a message box's OK, Yes or No).</summary>
     Public Shared Function Click(buttonText As String) As Action(Of Form)
-        Return Sub(f) Find(Of Button)(f, Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
+        Return Sub(f) CObj(Find(Of ButtonBase)(f, Function(b) b.Visible AndAlso b.Text.Replace("&", "") = buttonText)).PerformClick()
     End Function
 
     ''' <summary>Types into the dialog's first text box (an input box) and clicks OK.</summary>
@@ -45,6 +45,28 @@ Public NotInheritable Class Dialogs
                    Click("OK")(f)
                End Sub
     End Function
+
+    ''' <summary>Enters a path in an open or save file dialog and clicks Open or Save.</summary>
+    Public Shared Function ChooseFile(path As String) As Action(Of Form)
+        Return Sub(f)
+                   Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   Find(Of Button)(f, Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                   ' Mono's file dialog can miss a click while it still fills its view: click again.
+                   If f.Visible Then
+                       Dim again As New Timer With {.Interval = 200}
+                       AddHandler again.Tick, Sub()
+                                                  again.Dispose()
+                                                  If f.Visible Then ChooseFile(path)(f)
+                                              End Sub
+                       again.Start()
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>Double-clicks a control, as a user's double-click raises it.</summary>
+    Public Shared Sub DoubleClick(target As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+    End Sub
 
     Public Shared Function Find(Of T As Control)(parent As Control, match As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls

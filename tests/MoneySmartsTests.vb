@@ -236,7 +236,7 @@ Public Class MoneySmartsTests
                                       version = Dialogs.Named(Of Label)(f, "LabelVersion").Text
                                       inner = New Dialogs(Dialogs.Type("what do you want?"), Dialogs.Type("MoneySmarts"), Dialogs.Type("2"), Dialogs.Click("OK"))
                                       Dim label = Dialogs.Named(Of Label)(f, "lblBackDoor")
-                                      GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(label, {EventArgs.Empty})
+                                      Dialogs.DoubleClick(label)
                                       inner.Dispose()
                                       Dialogs.Click("OK")(f)
                                   End Sub)

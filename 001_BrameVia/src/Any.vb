@@ -31,6 +31,37 @@ Public Class Any
 
 #End Region
 
+#Region "Dialogs"
+
+    ''' <summary>
+    ''' Opens the general dialog of the given type (1 to 14, see AnyDlg) and returns its values
+    ''' after OK, or "" when it is cancelled.
+    ''' </summary>
+    Public Shared Function ShowAnyDialog(ByVal dialogType As Integer, ByVal dialogCaption As String, _
+            ByVal dialogMessage As String, ByVal currentValue As String, ByVal listValues As String, _
+            Optional ByVal addEmptyListItems As Boolean = True) As String
+        Dim results As String = ""
+
+        Using dlg As New AnyDlg
+            With dlg
+                .DialogType = dialogType
+                .DialogCaption = dialogCaption
+                .DialogMessage = dialogMessage
+                .CurrentValue = currentValue
+                .DialogValues = listValues
+                .AddEmptyListItems = addEmptyListItems
+                .OpenPage()
+                If .ShowDialog() = DialogResult.OK Then
+                    results = .DialogValues
+                End If
+            End With
+        End Using
+
+        Return results
+    End Function
+
+#End Region
+
 #Region "Text"
 
     ''' <summary>

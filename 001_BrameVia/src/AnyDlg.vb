@@ -98,9 +98,9 @@ Friend NotInheritable Class AnyDlg
                 Case 8
                     ' Returns "current|new|confirm" in that order.
                     Return txtCurPwd.Text + _delimPipe + txtNewPwd.Text + _delimPipe + txtConfirmPwd.Text
-                Case 9
+                Case 9, 13
                     ' For type 9 this is the picture path loaded in SetupInterface or chosen with
-                    ' Browse.
+                    ' Browse; for type 13 the "start|end" that ValidateInput stored.
                     Return _returnValues
                 Case 10
                     If chkKeep.Checked Then
@@ -733,6 +733,8 @@ Friend NotInheritable Class AnyDlg
                     .Height = 330
                     .ImageLocation = _returnValues
                     .Load()
+                    ' Mono applies AutoSize only at layout, so the natural size is set here too.
+                    .Size = .Image.Size
                     ' Switching to StretchImage after Load stops AutoSize from restoring the
                     ' natural size when Width and Height are changed below.
                     .SizeMode = PictureBoxSizeMode.StretchImage
