@@ -42,7 +42,8 @@ Partial Friend NotInheritable Class AnyToolsDlg
                 Case 2  ' Any.TOOL_TYPE_CLOCK
                     ' Return TimeString format only
 
-                    strDataValue = DateTimePicker1.Text
+                    ' The time as the picker shows it; Mono's Text is empty once the dialog closes.
+                    strDataValue = DateTimePicker1.Value.ToLongTimeString
 
                 Case 3  ' Any.TOOL_TYPE_CACLULATOR
                     strDataValue = txtResults.Text
@@ -138,9 +139,9 @@ Partial Friend NotInheritable Class AnyToolsDlg
                     If strDataValue.Length > 0 Then
                         ' look for text to see if we are including both date and time vales
                         If IsDate(strDataValue) Then
-                            ' Rebuilds a full date and time from the passed string, so both parts
-                            ' are kept.
-                            dtmSelDate = CDate(DateValue(strDataValue) & " " & TimeValue(strDataValue))
+                            ' Takes the passed time on today's date, the date the picker's range
+                            ' and its parsed Text fall on.
+                            dtmSelDate = Date.Today.Add(TimeValue(strDataValue).TimeOfDay)
                         End If
                     End If
                     With DateTimePicker1
