@@ -62,7 +62,7 @@ Public NotInheritable Class AnyFormat
 
                         ' True converts to TriState.True and False to TriState.False, so a tag
                         ' without "t" turns parentheses off rather than using the system default.
-                        result = FormatNumber(result, dig, TriState.UseDefault, TriState.UseDefault, CType(bParens, TriState))
+                        result = FormatNumber(result, dig, TriState.UseDefault, CType(bParens, TriState), TriState.UseDefault)
 
                     Case formatTag.ToLower.StartsWith("currency")
                         dig = -1
@@ -77,7 +77,7 @@ Public NotInheritable Class AnyFormat
                             dig = Integer.Parse(strDigits)
                         End If
 
-                        result = FormatCurrency(result, dig, TriState.UseDefault, TriState.UseDefault, CType(bParens, TriState))
+                        result = FormatCurrency(result, dig, TriState.UseDefault, CType(bParens, TriState), TriState.UseDefault)
 
                     Case formatTag.ToLower.StartsWith("percent")
                         dig = -1

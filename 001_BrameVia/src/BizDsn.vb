@@ -231,7 +231,7 @@ Public Class BizDsn
             tempConfigInfo = Me.ReadTableInfoFromConfigFile("SYSTEM_GLOBAL")
             If tempConfigInfo.Length > 0 Then
                 ' split the config table into it's individual records
-                tempAry = tempConfigInfo.Split(vbCrLf)
+                tempAry = tempConfigInfo.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For nn = 0 To tempAry.GetUpperBound(0)
                     ' strip beginning and ending spaces from the record 
                     ' -- this should never exist, but will help with development
@@ -355,7 +355,7 @@ Public Class BizDsn
             tempConfigInfo = Me.ReadTableInfoFromConfigFile("SYSTEM_LICENSE")
             If tempConfigInfo.Length > 0 Then
                 ' split the config table into it's individual records
-                tempAry = tempConfigInfo.Split(vbCrLf)
+                tempAry = tempConfigInfo.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For nn = 0 To tempAry.GetUpperBound(0)
                     ' strip beginning and ending spaces from the record 
                     ' -- this should never exist, but will help with development
@@ -817,7 +817,7 @@ Public Class BizDsn
 
             tempRecord = ReadTableInfoFromConfigFile(otherTable)
             If tempRecord.Length > 0 Then
-                calcAry = tempRecord.Split(vbCrLf)
+                calcAry = tempRecord.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For nn As Integer = 0 To calcAry.GetUpperBound(0)
                     tempRecUpr = calcAry(nn)
                     tempRecord = (calcAry(nn)).ToLower()
@@ -978,7 +978,7 @@ Public Class BizDsn
         Try
             tempInput = ReadTableInfoFromConfigFile(_tableName)
             If tempInput.Length > 0 Then
-                calcAry = tempInput.Split(vbCrLf)
+                calcAry = tempInput.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 For nn = 0 To calcAry.GetUpperBound(0)
                     ' Lines starting with an apostrophe are comment lines and are skipped. The
                     ' test runs before trimming, so an apostrophe after leading spaces is parsed
@@ -1071,7 +1071,7 @@ Public Class BizDsn
 
                 ' File must contain tables SYSTEM_GLOBAL and tblName (tables are identified by [[Table_Name]] format
                 If rawFile.Contains(tempTable) Then
-                    tableAry = rawFile.Split(tempTable)
+                    tableAry = rawFile.Split(New String() {_tblLeftBracket}, StringSplitOptions.None)
                     For ii As Integer = 0 To tableAry.GetUpperBound(0)
                         If tableAry(ii).ToUpper.StartsWith(tblName.ToUpper) Then
                             tblInfo = tableAry(ii)
