@@ -199,9 +199,10 @@ Public NotInheritable Class AnyPrint
                             dgvRow.Cells(1).Style.Font = documentFont
                         Next
                         .AutoResizeColumn(0)
-                        ' The value column takes the rest of the printable width, e.g. 800 - 100 -
-                        ' 100 margins - 150 label column - 5 = 445.
-                        .Columns(1).Width = ((currentPrtSetttings.DefaultPageSettings.PrintableArea.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) - .Columns(0).Width) - 5
+                        ' The value column takes the rest of the paper width within the margins, in
+                        ' hundredths of an inch taken as 96 DPI screen pixels, e.g. (850 - 100 - 100)
+                        ' * 0.96 - 150 label column - 5 = 469. (PrintableArea is empty under Mono.)
+                        .Columns(1).Width = (CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - .Columns(0).Width) - 5
                         ' Rows are resized after the widths are set so wrapped values get their
                         ' full height.
                         .AutoResizeRows()
@@ -215,7 +216,7 @@ Public NotInheritable Class AnyPrint
                         .Rows.Add((ary.GetUpperBound(0) + 1) * 3)
                         'Add data to each row', ################################################
                         .Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.TopLeft
-                        .Columns(0).Width = (currentPrtSetttings.DefaultPageSettings.PrintableArea.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) - 5
+                        .Columns(0).Width = CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - 5
 
                         Dim dgvRow As Windows.Forms.DataGridViewRow = Nothing
                         For j = 0 To ary.GetUpperBound(0)
@@ -232,9 +233,11 @@ Public NotInheritable Class AnyPrint
                             rowCnt = rowCnt + 1
                             dgvRow = .Rows(rowCnt)
                             dgvRow.Cells(0).Value = ""
+                            ' The spacer needs a font too, as the grid's formatting is printed.
+                            dgvRow.Cells(0).Style.Font = documentFont
                         Next
 
-                        .Columns(0).Width = (currentPrtSetttings.DefaultPageSettings.PrintableArea.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) - 5
+                        .Columns(0).Width = CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - 5
                         .AutoResizeRows()
 
                     End If
@@ -446,6 +449,8 @@ Public NotInheritable Class AnyPrint
                 .Columns.Clear()
                 .RowHeadersVisible = False
                 .ColumnHeadersVisible = False
+                ' No new-row placeholder: its cells stay Nothing under Mono and cannot be printed.
+                .AllowUserToAddRows = False
                 .RowCount = labelsAry.GetUpperBound(0) + 1
                 .ColumnCount = labelsAry.GetUpperBound(1) + 1
 

@@ -199,6 +199,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
         Dim yStart As Double = 0
         'fixed value left margin
         Dim leftPageMargin As Double=0
+        Dim topPageMargin As Double = 0
         Dim retValue As Double = 0
         Dim currentCol As String=""
         'loop control variables
@@ -222,8 +223,12 @@ Public Class AnyPrintDVG : Inherits PrintDocument
         Dim fractionBestFit As Single
         
         Try
-            ' All drawing coordinates below are in printer pixels, hence the DPI conversions.
-            e.Graphics.PageUnit = GraphicsUnit.Pixel
+            ' All drawing coordinates below are in printer pixels, hence the DPI conversions. Mono
+            ' places printed text in points whatever the page unit, so a printed page is drawn in
+            ' points, 72 to the inch; the preview keeps the printer's pixels.
+            Dim dpiX As Single = If(PrintController.IsPreview, e.Graphics.DpiX, 72.0F)
+            Dim dpiY As Single = If(PrintController.IsPreview, e.Graphics.DpiY, 72.0F)
+            e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
             'print once to get counts
             If _pageCount = 0 Then
                 _colCount = GetColCount()
@@ -233,16 +238,16 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                 ' Grid widths are in screen pixels and PageUnit is set to printer pixels, so both
                 ' scales are printer DPI over screen DPI. At 600 and 96 DPI, a 100 px column
                 ' prints 625 px wide.
-                If e.Graphics.DpiX <> xGraphics.DpiX Or e.Graphics.DpiY <> xGraphics.DpiY _
+                If dpiX <> xGraphics.DpiX Or dpiY <> xGraphics.DpiY _
                 Then
                     ' In landscape the printer's X and Y resolutions are paired with the other
                     ' screen axis.
                     If DefaultPageSettings.Landscape Then
-                        _xScale = (e.Graphics.DpiY / xGraphics.DpiX)
-                        _yScale = (e.Graphics.DpiX / xGraphics.DpiY)
+                        _xScale = (dpiY / xGraphics.DpiX)
+                        _yScale = (dpiX / xGraphics.DpiY)
                     Else
-                        _xScale = (e.Graphics.DpiX / xGraphics.DpiX)
-                        _yScale = (e.Graphics.DpiY / xGraphics.DpiY)
+                        _xScale = (dpiX / xGraphics.DpiX)
+                        _yScale = (dpiY / xGraphics.DpiY)
                     End If
                 Else
                     _xScale = 1
@@ -273,8 +278,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                         ) 
                     ' PaperSize and Margins are in hundredths of an inch. A width of 850 with 100
                     ' on each side gives 650/100*600 = 3900 px at 600 DPI.
-                    _pageHeight = (_pageHeight/100) * e.Graphics.DpiY
-                    _pageWidth = (_pageWidth/100) * e.Graphics.DpiX
+                    _pageHeight = (_pageHeight/100) * dpiY
+                    _pageWidth = (_pageWidth/100) * dpiX
                 end with
                 ' In landscape the printable width and height are exchanged.
                 If DefaultPageSettings.Landscape Then
@@ -419,19 +424,20 @@ Public Class AnyPrintDVG : Inherits PrintDocument
             'determine starting vertical values
             If DefaultPageSettings.Landscape Then
                 yStart = DefaultPageSettings.Margins.Left _
-                    / 100 * e.Graphics.DpiX
+                    / 100 * dpiX
             Else
                 yStart = DefaultPageSettings.Margins.Top _
-                    / 100 * e.Graphics.DpiY
+                    / 100 * dpiY
             End If
             If DefaultPageSettings.Landscape Then
                 xStart = DefaultPageSettings.Margins.Bottom _
-                    / 100 * e.Graphics.DpiY
+                    / 100 * dpiY
             Else
                 xStart = DefaultPageSettings.Margins.Left _
-                    / 100 * e.Graphics.DpiX
+                    / 100 * dpiX
             End If
             leftPageMargin = xStart
+            topPageMargin = yStart
 
             'Center title on page
             If _reportTitle.Length > 0 Then
@@ -540,7 +546,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                         End If
                     Next col
                     'cancel for loop if actual row height goes out of bounds
-                    If _rowHeight + yStart > _pageHeight Then
+                    ' yStart counts from the page's edge, _pageHeight from the top margin.
+                    If _rowHeight + yStart > _pageHeight + topPageMargin Then
                         _pageCount -= 1 'set the last row to the next page
                         _rowFrom = row
                         Exit For
@@ -618,7 +625,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                 End With
                 yStart = pageLength - _
                   bottomMargin
-                yStart = yStart / 100 * e.Graphics.DpiY
+                yStart = yStart / 100 * dpiY
                 yStart = yStart + (_rowHeight * 2)
 
                 colMax = 0

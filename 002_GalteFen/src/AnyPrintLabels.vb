@@ -42,6 +42,11 @@ Public Class AnyPrintLabels
     Private _marginLeft As Double = 0.5
     Private _marginRight As Double = 0.5
     Private _fontColor As String = "Black"
+    ''' <summary>
+    ''' Drawing units to the inch for the page being printed.
+    ''' </summary>
+    Private _dpiX As Single = 0
+    Private _dpiY As Single = 0
 
     Public Property DataGridView() As DataGridView
         Get
@@ -176,7 +181,11 @@ Public Class AnyPrintLabels
 
         Try
 
-            e.Graphics.PageUnit = GraphicsUnit.Pixel
+            ' Mono places printed text in points whatever the page unit, so a printed page is
+            ' drawn in points, 72 to the inch; the preview keeps the printer's pixels.
+            _dpiX = If(PrintController.IsPreview, e.Graphics.DpiX, 72.0F)
+            _dpiY = If(PrintController.IsPreview, e.Graphics.DpiY, 72.0F)
+            e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
             ' Layout is computed only on the first page of a run. BeginDocPrint resets
             ' _pageCount, so each preview or print recomputes it.
             If _pageCount = 0 Then
@@ -184,14 +193,14 @@ Public Class AnyPrintLabels
                 Dim FakeGraphic As Graphics = FakeForm.CreateGraphics
                 ' The scale is the printer DPI over the screen DPI, for example 600 / 96 =
                 ' 6.25. In landscape the printer axes are swapped.
-                If (e.Graphics.DpiX <> FakeGraphic.DpiX) Or (e.Graphics.DpiY <> FakeGraphic.DpiY) Then
+                If (_dpiX <> FakeGraphic.DpiX) Or (_dpiY <> FakeGraphic.DpiY) Then
                     ' They just plain switched the Dpi settings on the graphics object, so we compensate for it
                     If DefaultPageSettings.Landscape Then
-                        _xScale = e.Graphics.DpiY / FakeGraphic.DpiX
-                        _yScale = e.Graphics.DpiX / FakeGraphic.DpiY
+                        _xScale = _dpiY / FakeGraphic.DpiX
+                        _yScale = _dpiX / FakeGraphic.DpiY
                     Else
-                        _xScale = e.Graphics.DpiX / FakeGraphic.DpiX
-                        _yScale = e.Graphics.DpiY / FakeGraphic.DpiY
+                        _xScale = _dpiX / FakeGraphic.DpiX
+                        _yScale = _dpiY / FakeGraphic.DpiY
                     End If
 
                 Else
@@ -216,9 +225,9 @@ Public Class AnyPrintLabels
                     ' Notice: "PaperSize.Width" is never affected by the Orientation property
                     _pageWidth = .PaperSize.Width - (.Margins.Left + .Margins.Right)
                     ' Convert from 1/100th of in to 1/inch-base
-                    _pageHeight = _pageHeight / 100 * e.Graphics.DpiY
+                    _pageHeight = _pageHeight / 100 * _dpiY
                     ' Convert from 1/100th of in to 1/inch-base
-                    _pageWidth = _pageWidth / 100 * e.Graphics.DpiX
+                    _pageWidth = _pageWidth / 100 * _dpiX
 
                 End With
 
@@ -257,12 +266,12 @@ Public Class AnyPrintLabels
 
             '###############################
             If DefaultPageSettings.Landscape Then
-                YHeaderOffset = DefaultPageSettings.Margins.Left / 100 * e.Graphics.DpiX
-                XHeaderOffset = DefaultPageSettings.Margins.Bottom / 100 * e.Graphics.DpiY
+                YHeaderOffset = DefaultPageSettings.Margins.Left / 100 * _dpiX
+                XHeaderOffset = DefaultPageSettings.Margins.Bottom / 100 * _dpiY
 
             Else
-                YHeaderOffset = DefaultPageSettings.Margins.Top / 100 * e.Graphics.DpiY
-                XHeaderOffset = DefaultPageSettings.Margins.Left / 100 * e.Graphics.DpiX
+                YHeaderOffset = DefaultPageSettings.Margins.Top / 100 * _dpiY
+                XHeaderOffset = DefaultPageSettings.Margins.Left / 100 * _dpiX
             End If
             '###############################
 
@@ -335,9 +344,9 @@ Public Class AnyPrintLabels
             Case HorizontalAlignment.Left
                 Select Case Me.LabelColumns
                     Case Is > 3
-                        XAdjust = (0.15 * (GraphicObject.DpiX))
+                        XAdjust = (0.15 * _dpiX)
                     Case Else
-                        XAdjust = (0.25 * (GraphicObject.DpiX))
+                        XAdjust = (0.25 * _dpiX)
                 End Select
             Case Else
                 ' For Right and Center, the measured text width is taken from the cell width.

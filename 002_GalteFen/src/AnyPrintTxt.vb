@@ -15,9 +15,10 @@ Public Class AnyPrintTxt
 
     Private _textData As String = ""
     ''' <summary>
-    ''' Index of the first character not yet printed. BeginDocPrint resets it for each run.
+    ''' Index of the first line not yet printed. BeginDocPrint resets it for each run.
     ''' </summary>
     Private _textPosition As Integer = 0
+    Private _lines As List(Of String) = Nothing
     Private _documentFont As New System.Drawing.Font("Courier New", 10, FontStyle.Regular)
 
     Public Property DocumentFont() As System.Drawing.Font
@@ -47,21 +48,37 @@ Public Class AnyPrintTxt
     End Sub
 
     Private Sub PrintDocPage(ByVal Sender As System.Object, ByVal e As PrintPageEventArgs) Handles MyBase.PrintPage
-        Dim charsFitted As Integer = 0
-        Dim linesFilled As Integer = 0
-        Dim pageText As String = _textData.Substring(_textPosition)
+        ' Margins come in hundredths of an inch. Mono places printed text in points whatever the
+        ' page unit, while its preview needs the display unit; either is right elsewhere.
+        Dim scale As Single = If(PrintController.IsPreview, 1.0F, 0.72F)
+        e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Display, GraphicsUnit.Point)
+        Dim margins As New RectangleF(e.MarginBounds.Left * scale, e.MarginBounds.Top * scale, e.MarginBounds.Width * scale, e.MarginBounds.Height * scale)
+        Dim lineHeight As Single = _documentFont.GetHeight(e.Graphics)
+        Dim top As Single = margins.Top
+        Dim fitted As Integer = 0
 
-        ' Only whole lines are placed, so a line is never cut at the bottom margin.
-        Using fmt As New StringFormat(StringFormatFlags.LineLimit)
-            e.Graphics.MeasureString(pageText, _documentFont, e.MarginBounds.Size, fmt, charsFitted, linesFilled)
-            e.Graphics.DrawString(pageText, _documentFont, Brushes.Black, e.MarginBounds, fmt)
-        End Using
+        ' Line by line, whole lines only, so none is cut at the bottom margin. A line
+        ' wider than the margins is wrapped, at a space where there is one.
+        Do While _textPosition < _lines.Count AndAlso top + lineHeight <= margins.Bottom
+            fitted = _lines(_textPosition).Length
+            Do While fitted > 1 AndAlso e.Graphics.MeasureString(_lines(_textPosition).Substring(0, fitted), _documentFont).Width > margins.Width
+                fitted -= 1
+            Loop
+            If fitted < _lines(_textPosition).Length Then
+                If _lines(_textPosition).LastIndexOf(" "c, fitted - 1) > 0 Then fitted = _lines(_textPosition).LastIndexOf(" "c, fitted - 1) + 1
+                _lines.Insert(_textPosition + 1, _lines(_textPosition).Substring(fitted))
+                _lines(_textPosition) = _lines(_textPosition).Substring(0, fitted)
+            End If
+            e.Graphics.DrawString(_lines(_textPosition), _documentFont, Brushes.Black, margins.Left, top)
+            top += lineHeight
+            _textPosition += 1
+        Loop
 
-        _textPosition += charsFitted
-        e.HasMorePages = charsFitted > 0 AndAlso _textPosition < _textData.Length
+        e.HasMorePages = _textPosition < _lines.Count
     End Sub
 
     Private Sub BeginDocPrint(ByVal Sender As System.Object, ByVal e As PrintEventArgs) Handles MyBase.BeginPrint
+        _lines = New List(Of String)(_textData.Replace(vbCrLf, vbLf).Split(CChar(vbLf)))
         _textPosition = 0
     End Sub
 

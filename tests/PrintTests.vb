@@ -1,0 +1,111 @@
+Imports GalteFen
+
+''' <summary>
+''' Each AnyPrint job shown to the stand-in PDF printer and read back, or answered in its
+''' preview, then the layout rules beneath.
+''' </summary>
+Public Class PrintTests
+
+    ''' <summary>The shown lines, spaces folded, so columns can be compared as words.</summary>
+    Private Shared Function Lines(pages As String()) As String()
+        Return String.Join(vbLf, pages).Split(ChrW(10)).Select(Function(l) String.Join(" ", l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries))).Where(Function(l) l.Length > 0).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PrintTextPrintsEveryLineOverPagesWithinTheMargins()
+        Dim text = Enumerable.Range(1, 150).Select(Function(i) "Line number " & i).ToList()
+        text.Add(String.Join(" ", Enumerable.Repeat("wrapped", 40)))
+        Dim pages = Printed.Pages(Sub() AnyPrint.PrintText(String.Join(vbCrLf, text), False))
+        Dim shown = Lines(pages)
+        Assert.True(pages.Length >= 3, "pages: " & pages.Length)
+        Assert.Equal(text.Take(150), shown.Take(150))
+        Assert.Equal(40, shown.Skip(150).Sum(Function(l) l.Split(" "c).Length))
+        Assert.True(shown.Length > 151, "the long line is wrapped")
+    End Sub
+
+    <Fact>
+    Public Sub PrintTextPreviewShowsTheDocumentInItsFont()
+        Dim document As AnyPrintTxt = Nothing
+        Using New Dialogs(Sub(f)
+                              document = CType(CType(f, PrintPreviewDialog).Document, AnyPrintTxt)
+                              f.Close()
+                          End Sub)
+            AnyPrint.PrintText("preview", True, New Font("Courier New", 12))
+        End Using
+        Assert.Equal(12, document.DocumentFont.Size)
+    End Sub
+
+    <Theory>
+    <InlineData("sum", "TOTAL 60.00 3.50")>
+    <InlineData("Average", "AVERAGE 20.00 1.17")>
+    <InlineData("avg", "AVERAGE 20.00 1.17")>
+    <InlineData("count", "COUNT 3 3")>
+    <InlineData("MAX", "MAXIMUM 30.00 2.00")>
+    <InlineData("minimum", "MINIMUM 10.00 0.50")>
+    Public Sub PrintArrayPrintsColumnsAndEachSummary(summary As String, expected As String)
+        Dim data(,) As Object = {{"Apples", 10, 1.0}, {"Pears", 20, 0.5}, {"Plums", 30, 2.0}}
+        Dim pages = Printed.Pages(Sub() AnyPrint.PrintArray(data, "Fruit|Count|Price", "VARCHAR|INT|MONEY", "Fruit Report", True, summary, False))
+        Dim shown = Lines(pages)
+        Assert.Equal("Fruit Report", shown(0))
+        Assert.Equal("Fruit Count Price", shown(2))
+        Assert.Equal({"Apples 10 1", "Pears 20 0.5", "Plums 30 2"}, shown.Skip(4).Take(3))
+        Assert.Equal(expected, shown(8))
+    End Sub
+
+    <Fact>
+    Public Sub PrintDocumentPutsNamesBesideOrAboveValues()
+        Dim beside = Lines(Printed.Pages(Sub() AnyPrint.PrintDocument("Order_No|Status", "1042|Open", "Order", False, 0)))
+        Assert.Contains("Order", beside)
+        Assert.Contains(beside, Function(l) l.StartsWith("Order") AndAlso l.EndsWith("1042"))
+        Assert.Contains("Status: Open", beside)
+        Dim above = Lines(Printed.Pages(Sub() AnyPrint.PrintDocument("Order_No|Status", "1042|Open", "Order", False, 1)))
+        Assert.Equal({"Order No", "1042", "Status", "Open"}, above.SkipWhile(Function(l) l <> "Order No").Take(4))
+    End Sub
+
+    <Fact>
+    Public Sub PrintDataGridViewPrintsTitleHeadingsCellsAndFooterOverPages()
+        Using grid As New DataGridView With {.ColumnCount = 2, .AllowUserToAddRows = False}
+            grid.Columns(0).Name = "Name"
+            grid.Columns(1).Name = "Amount"
+            For i = 1 To 120
+                grid.Rows.Add("Person " & i, (i * 10).ToString)
+            Next
+            Dim pages = Printed.Pages(Sub() AnyPrint.PrintDataGridView(grid, "People", False, footerText:="Page Footer"))
+            Dim shown = Lines(pages)
+            Assert.True(pages.Count(Function(p) p.Trim.Length > 0) >= 2, "pages: " & pages.Length)
+            Assert.Equal("People", shown(0))
+            Assert.Contains("Name Amount", shown)
+            Assert.Contains("Person 1 10", shown)
+            Assert.Contains("Person 120 1200", shown)
+            Assert.Contains(shown, Function(l) l.Contains("Page Footer"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintLabelsFillsColumnsDownThenAcrossFromTheFirstPosition()
+        Dim items = Enumerable.Range(1, 35).Select(Function(i) "Label " & i).ToArray()
+        Dim pages = Printed.Pages(Sub() AnyPrint.PrintLabels(items, New Font("Arial", 10), "Black", False, 5, rowsPerPage:=10, colsPerPage:=3))
+        Assert.Equal(2, pages.Count(Function(p) p.Trim.Length > 0))
+        Dim first = Lines({pages(0)})
+        ' Positions 1 to 4 stay empty, so the first column holds labels 1 to 6 in rows 5 to 10.
+        Assert.Equal("Label 7 Label 17", first(0))
+        Assert.Equal("Label 1 Label 11 Label 21", first(4))
+        Assert.Equal("Label 6 Label 16 Label 26", first(9))
+        Assert.Contains("Label 27", pages(1))
+        Assert.Contains("Label 35", pages(1))
+    End Sub
+
+    <Fact>
+    Public Sub PrintersAreListedAndSetupReturnsItsSettings()
+        Assert.True(AnyPrint.PrinterExists())
+        Assert.Contains("PDF", AnyPrint.ReadInstalledPrintersList().Split("|"c))
+        Dim current As New Drawing.Printing.PrinterSettings With {.Copies = 2}
+        Using New Dialogs(Dialogs.Click("Cancel"))
+            Assert.Same(current, AnyPrint.ShowPrintSetupDialog(current))
+        End Using
+        Using New Dialogs(Dialogs.Click("OK"))
+            Assert.Equal("PDF", AnyPrint.ShowPrintSetupDialog(current).PrinterName)
+        End Using
+    End Sub
+
+End Class
