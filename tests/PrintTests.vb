@@ -82,6 +82,21 @@ Public Class PrintTests
     End Sub
 
     <Fact>
+    Public Sub PrintDataGridViewPreviewMakesTheSamePages()
+        Using grid As New DataGridView With {.ColumnCount = 2, .AllowUserToAddRows = False}
+            For i = 1 To 120
+                grid.Rows.Add("Person " & i, i.ToString)
+            Next
+            Using document As New AnyPrintDVG(grid) With {.ReportTitle = "People", .FooterText = "Footer"}
+                Dim preview As New Drawing.Printing.PreviewPrintController
+                document.PrintController = preview
+                document.Print()
+                Assert.Equal(3, preview.GetPreviewPageInfo().Length)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrintLabelsFillsColumnsDownThenAcrossFromTheFirstPosition()
         Dim items = Enumerable.Range(1, 35).Select(Function(i) "Label " & i).ToArray()
         Dim pages = Printed.Pages(Sub() AnyPrint.PrintLabels(items, New Font("Arial", 10), "Black", False, 5, rowsPerPage:=10, colsPerPage:=3))

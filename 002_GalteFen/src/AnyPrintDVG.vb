@@ -394,7 +394,9 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                 '   - Height of title + Height of heading + Height buffer
                 Dim pageHt As Double = _pageHeight
                 'Adjust page height 
-                If _repeatTitle = True Then pageHt = pageHt - _titleHeight
+                ' The title's space is kept on every page of the first column group, which is
+                ' every page of a grid one page wide, so it is always taken off here.
+                pageHt = pageHt - _titleHeight
                 If _repeatColumnHeadings = True Then pageHt = pageHt - _rowHeight
                 _rowsPerPage = pageHt \ _rowHeight
 
