@@ -181,13 +181,7 @@ Public Class Any
     ''' </summary>
     Public Shared Function PopulateComboBox(ByVal cbo As ComboBox, ByVal listValues As String, _
             ByVal selectedIndex As Integer, ByVal addEmptyItem As Boolean) As Boolean
-        cbo.Items.Clear()
-        If addEmptyItem Then cbo.Items.Add("")
-        For Each strItem As String In listValues.Split(_delimPipe)
-            If strItem.Length > 0 Then cbo.Items.Add(strItem)
-        Next
-        If selectedIndex < cbo.Items.Count Then cbo.SelectedIndex = selectedIndex
-        Return cbo.Items.Count > 0
+        Return PopulateList(cbo, cbo.Items, listValues, selectedIndex, addEmptyItem)
     End Function
 
     ''' <summary>
@@ -195,13 +189,18 @@ Public Class Any
     ''' </summary>
     Public Shared Function PopulateListBox(ByVal lst As ListBox, ByVal listValues As String, _
             ByVal selectedIndex As Integer, ByVal addEmptyItem As Boolean) As Boolean
-        lst.Items.Clear()
-        If addEmptyItem Then lst.Items.Add("")
+        Return PopulateList(lst, lst.Items, listValues, selectedIndex, addEmptyItem)
+    End Function
+
+    Private Shared Function PopulateList(ByVal control As ListControl, ByVal items As IList, ByVal listValues As String, _
+            ByVal selectedIndex As Integer, ByVal addEmptyItem As Boolean) As Boolean
+        items.Clear()
+        If addEmptyItem Then items.Add("")
         For Each strItem As String In listValues.Split(_delimPipe)
-            If strItem.Length > 0 Then lst.Items.Add(strItem)
+            If strItem.Length > 0 Then items.Add(strItem)
         Next
-        If selectedIndex < lst.Items.Count Then lst.SelectedIndex = selectedIndex
-        Return lst.Items.Count > 0
+        If selectedIndex < items.Count Then control.SelectedIndex = selectedIndex
+        Return items.Count > 0
     End Function
 
     ''' <summary>
@@ -242,19 +241,19 @@ Public Class Any
     ''' Returns the checked items' texts joined by "|", or "" when none is checked.
     ''' </summary>
     Public Shared Function CheckListBoxSelectedItems(ByVal lst As CheckedListBox) As String
-        Dim strItems As New List(Of String)
-        For Each objItem As Object In lst.CheckedItems
-            If objItem.ToString.Length > 0 Then strItems.Add(objItem.ToString)
-        Next
-        Return String.Join(_delimPipe, strItems.ToArray)
+        Return JoinItems(lst.CheckedItems)
     End Function
 
     ''' <summary>
     ''' Returns every item's text joined by "|".
     ''' </summary>
     Public Shared Function ExtractListBoxItems(ByVal lst As ListBox) As String
+        Return JoinItems(lst.Items)
+    End Function
+
+    Private Shared Function JoinItems(ByVal items As IEnumerable) As String
         Dim strItems As New List(Of String)
-        For Each objItem As Object In lst.Items
+        For Each objItem As Object In items
             If objItem.ToString.Length > 0 Then strItems.Add(objItem.ToString)
         Next
         Return String.Join(_delimPipe, strItems.ToArray)

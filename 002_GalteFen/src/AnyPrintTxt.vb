@@ -55,21 +55,25 @@ Public Class AnyPrintTxt
         Dim margins As New RectangleF(e.MarginBounds.Left * scale, e.MarginBounds.Top * scale, e.MarginBounds.Width * scale, e.MarginBounds.Height * scale)
         Dim lineHeight As Single = _documentFont.GetHeight(e.Graphics)
         Dim top As Single = margins.Top
+        Dim line As String = ""
         Dim fitted As Integer = 0
+        Dim space As Integer = 0
 
         ' Line by line, whole lines only, so none is cut at the bottom margin. A line
         ' wider than the margins is wrapped, at a space where there is one.
         Do While _textPosition < _lines.Count AndAlso top + lineHeight <= margins.Bottom
-            fitted = _lines(_textPosition).Length
-            Do While fitted > 1 AndAlso e.Graphics.MeasureString(_lines(_textPosition).Substring(0, fitted), _documentFont).Width > margins.Width
+            line = _lines(_textPosition)
+            fitted = line.Length
+            Do While fitted > 1 AndAlso e.Graphics.MeasureString(line.Substring(0, fitted), _documentFont).Width > margins.Width
                 fitted -= 1
             Loop
-            If fitted < _lines(_textPosition).Length Then
-                If _lines(_textPosition).LastIndexOf(" "c, fitted - 1) > 0 Then fitted = _lines(_textPosition).LastIndexOf(" "c, fitted - 1) + 1
-                _lines.Insert(_textPosition + 1, _lines(_textPosition).Substring(fitted))
-                _lines(_textPosition) = _lines(_textPosition).Substring(0, fitted)
+            If fitted < line.Length Then
+                space = line.LastIndexOf(" "c, fitted - 1)
+                If space > 0 Then fitted = space + 1
+                _lines.Insert(_textPosition + 1, line.Substring(fitted))
+                line = line.Substring(0, fitted)
             End If
-            e.Graphics.DrawString(_lines(_textPosition), _documentFont, Brushes.Black, margins.Left, top)
+            e.Graphics.DrawString(line, _documentFont, Brushes.Black, margins.Left, top)
             top += lineHeight
             _textPosition += 1
         Loop
