@@ -54,10 +54,26 @@ Public Class AnyToolsTests
                           End Sub)
             Assert.Equal(0.0, AnyTools.ShowCalculator(5))
         End Using
+        Dim shown As String = Nothing
+        Using New Dialogs(Sub(f)
+                              shown = Text(f, "txtResults")
+                              Dialogs.Click("OK")(f)
+                          End Sub)
+            Assert.Equal(42.5, AnyTools.ShowCalculator(42.5))
+        End Using
+        Assert.Equal(42.5.ToString, shown)
+        Using New Dialogs(Sub(f)
+                              Press(f, "btn7")
+                              Dialogs.Click("OK")(f)
+                          End Sub)
+            Assert.Equal(7.0, AnyTools.ShowCalculator(42.5))
+        End Using
     End Sub
 
     <Theory>
     <InlineData("12 + 3 = * 2 =", "30")>
+    <InlineData("12 + 123 =", "135")>
+    <InlineData("12 + 7 * 3 =", "57")>
     <InlineData("9 - 4 =", "5")>
     <InlineData("1 . 5 * 4 =", "6")>
     <InlineData("200 * 10 %", "20")>
@@ -96,9 +112,14 @@ Public Class AnyToolsTests
                               Press(f, "btnFinanceCalc")
                               fields = String.Join("|", {"txtMonths", "txtPayment", "txtTotalPymts", "txtTotalInt", "txtBalance"}.Select(Function(n) Text(f, n)))
                               Press(f, "btnFinanceCopy")
+                              Dialogs.Named(Of TextBox)(f, "txtLoanAmt").Text = "200000"
+                              Dialogs.Named(Of TextBox)(f, "txtIntRate").Text = "4.5"
+                              Dialogs.Named(Of TextBox)(f, "txtYears").Text = "30"
+                              Press(f, "btnFinanceCalc")
                               Dialogs.Click("OK")(f)
                           End Sub, Dialogs.Click("OK"), Dialogs.Click("OK"))
-            AnyTools.ShowFinanceCalculator()
+            ' A second calculation's schedule names its own term once.
+            Assert.Contains("Term (Months): 360" & vbCrLf, AnyTools.ShowFinanceCalculator())
         End Using
         Assert.Equal("12|860.66|10,327.93|327.93|0.00", fields)
         Dim rows = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)

@@ -158,6 +158,10 @@ Partial Friend NotInheritable Class AnyToolsDlg
                     SetButtonLocation(pCalc)
                     Me.Text = "Calculator"
                     ClearCalculator()
+                    ' Opens on the value passed in; the first key typed starts a new entry, as
+                    ' on any opening.
+                    txtResults.Text = strDataValue
+                    myCalc.NewEntry = True
                     pCalc.Visible = True
 
                 Case 4 ' TOOL_TYPE_LOANS,
@@ -263,6 +267,8 @@ Partial Friend NotInheritable Class AnyToolsDlg
 
         ' the decimal point is added as text, only once
         If strNum = "." Then
+            ' A point that begins a new entry starts it at "0.".
+            If myCalc.NewEntry Then EnterNumber(0)
             If Not txtResults.Text.Contains(".") Then txtResults.Text = txtResults.Text & "."
             Exit Sub
         End If
@@ -311,13 +317,12 @@ Partial Friend NotInheritable Class AnyToolsDlg
 #Region "   Calculator  "
     Private Sub EnterNumber(ByVal intNumber As Integer)
 
-        ' While an operator is pending, and the box still shows the first operand, the next digit
-        ' starts a new entry. For example, after "12 +", pressing 3 shows "3".
-        If myCalc.Status1 = True And myCalc.Status2 = False Then
-            If myCalc.Value1.ToString = txtResults.Text Then
-                ' clear the results
-                txtResults.Text = ""
-            End If
+        ' The first digit after an operator starts a new entry. For example, after "12 +",
+        ' pressing 3 shows "3", and 123 then shows "123".
+        If myCalc.NewEntry Then
+            ' clear the results
+            txtResults.Text = ""
+            myCalc.NewEntry = False
         End If
 
         ' Add the number the Textbox
@@ -358,6 +363,9 @@ Partial Friend NotInheritable Class AnyToolsDlg
                 End If
 
             Else
+                ' A pending operator with its second entry typed is worked out first, left to
+                ' right. For example, "12 + 7 *" shows 19.
+                If myCalc.Status1 And Not myCalc.Status2 And Not myCalc.NewEntry Then EnterOperator("=")
                 ' get initial value
                 If txtResults.Text.Length > 0 Then
                     myCalc.Value1 = CDbl(txtResults.Text)
@@ -365,6 +373,7 @@ Partial Friend NotInheritable Class AnyToolsDlg
                 myCalc.Status1 = True
                 myCalc.Status2 = False
                 myCalc.LastOper = strOper
+                myCalc.NewEntry = True
             End If
 
         End If

@@ -30,7 +30,6 @@ Partial Friend NotInheritable Class AnyToolsDlg
             arHdr(0) += txtLoanAmt.Text
             arHdr(1) += txtIntRate.Text
             arHdr(2) += txtYears.Text
-            arHdr(3) += txtMonths.Text
             arHdr(3) += CStr(intNumPayments)
             arHdr(4) += FormatNumber(dblTotPrincipal + dblTotInterest, 2)
             arHdr(5) += FormatNumber(dblTotInterest, 2)

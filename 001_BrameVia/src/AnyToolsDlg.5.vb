@@ -12,6 +12,7 @@ Partial Friend Class AnyToolsDlg
         Public Results As Double
         Public Status1 As Boolean
         Public Status2 As Boolean
+        Public NewEntry As Boolean
     End Structure
 
     ''' <summary>
