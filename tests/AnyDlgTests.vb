@@ -24,6 +24,22 @@ Public Class AnyDlgTests
                End Sub
     End Function
 
+    ''' <summary>
+    ''' Answers the dialog with first (an OK whose check fails and whose message is answered),
+    ''' then, a moment later and only if the dialog is still open, with [next].
+    ''' </summary>
+    Private Shared Function ThenLater(first As Action(Of Form), [next] As Action(Of Form)) As Action(Of Form)
+        Return Sub(f)
+                   first(f)
+                   Dim later As New Timer With {.Interval = 300}
+                   AddHandler later.Tick, Sub()
+                                              later.Dispose()
+                                              If f.Visible Then [next](f)
+                                          End Sub
+                   later.Start()
+               End Sub
+    End Function
+
     <Fact>
     Public Sub TextTypesReturnTheTextAndCancelReturnsNothing()
         Assert.Equal("hello", Run(1, "abc", "", Fill("txtInput", "hello")))
@@ -42,11 +58,10 @@ Public Class AnyDlgTests
     <Fact>
     Public Sub AnEmptyRequiredListKeepsTheDialogOpen()
         Dim messages As New List(Of String)
-        Dim result = Run(3, "", "Red|Green|Blue", Sub(f)
-                                                      Dialogs.Click("OK")(f)
-                                                      Dialogs.Named(Of ComboBox)(f, "cboData").SelectedItem = "Blue"
-                                                      Dialogs.Click("OK")(f)
-                                                  End Sub, messages)
+        Dim result = Run(3, "", "Red|Green|Blue", ThenLater(Dialogs.Click("OK"), Sub(f)
+                                                                                     Dialogs.Named(Of ComboBox)(f, "cboData").SelectedItem = "Blue"
+                                                                                     Dialogs.Click("OK")(f)
+                                                                                 End Sub), messages)
         Assert.Equal({"Please select a value from the list."}, messages)
         Assert.Equal("Blue", result)
         messages.Clear()
@@ -63,6 +78,7 @@ Public Class AnyDlgTests
                                                                  Dialogs.Click("Large")(f)
                                                                  Dialogs.Click("OK")(f)
                                                              End Sub))
+        Assert.Equal("Medium", Run(6, "Medium", "Small|Medium|Large", Dialogs.Click("OK")))
         Dim cancelShown As Boolean = True
         Assert.Equal("No", Run(6, "", "Yes|No", Sub(f)
                                                       cancelShown = Dialogs.Named(Of Button)(f, "btnCancel").Visible
@@ -89,12 +105,12 @@ Public Class AnyDlgTests
 
         Dim messages As New List(Of String)
         Dim cleared As String = Nothing
-        Run(8, "", "", Sub(f)
-                           Fill("txtCurPwd", "old", "txtNewPwd", "old", "txtConfirmPwd", "old")(f)
-                           Fill("txtNewPwd", "new", "txtConfirmPwd", "other")(f)
-                           cleared = Dialogs.Named(Of TextBox)(f, "txtNewPwd").Text & Dialogs.Named(Of TextBox)(f, "txtConfirmPwd").Text
-                           Dialogs.Click("Cancel")(f)
-                       End Sub, messages)
+        Dim result = Run(8, "", "", ThenLater(Fill("txtCurPwd", "old", "txtNewPwd", "old", "txtConfirmPwd", "old"),
+                                              ThenLater(Sub(f)
+                                                            Fill("txtNewPwd", "new", "txtConfirmPwd", "other")(f)
+                                                            cleared = Dialogs.Named(Of TextBox)(f, "txtNewPwd").Text & Dialogs.Named(Of TextBox)(f, "txtConfirmPwd").Text
+                                                        End Sub, Fill("txtNewPwd", "new", "txtConfirmPwd", "new"))), messages)
+        Assert.Equal("old|new|new", result)
         Assert.StartsWith("These passwords are the same.", messages(0))
         Assert.Equal("The passwords are not the same; please re-enter your password.", messages(1))
         Assert.Equal("", cleared)
@@ -163,8 +179,14 @@ Public Class AnyDlgTests
     End Sub
 
     <Fact>
-    Public Sub RangeReturnsStartAndEnd()
+    Public Sub RangeReturnsStartAndEndAndRequiresBoth()
         Assert.Equal("10|20", Run(13, "1|2", "", Fill("txtRangeStart", " 10 ", "txtRangeEnd", "20")))
+        For Each blank In {"Start", "End"}
+            Dim messages As New List(Of String)
+            Assert.Equal("10|20", Run(13, "", "", ThenLater(Fill("txtRangeStart", "10", "txtRangeEnd", "20", "txtRange" & blank, ""),
+                                                            Fill("txtRangeStart", "10", "txtRangeEnd", "20")), messages))
+            Assert.Equal({"Please enter the " & blank & " Range value."}, messages)
+        Next
     End Sub
 
 End Class

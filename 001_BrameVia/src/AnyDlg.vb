@@ -347,7 +347,7 @@ Friend NotInheritable Class AnyDlg
                                     ' 75.
                                     grpOptions.Height = RadioButton2.Top + RadioButton2.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton1.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton1.Checked = True
                                 Case 1
                                     RadioButton2.Text = strValues(intLoop1)
                                     If RadioButton2.Width + RadioButton2.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton2.Width + RadioButton2.Left * 2
@@ -355,7 +355,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton2.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton3.Top + RadioButton3.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton2.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton2.Checked = True
                                 Case 2
                                     If RadioButton3.Width + RadioButton3.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton3.Width + RadioButton3.Left * 2
                                     RadioButton3.Text = strValues(intLoop1)
@@ -363,7 +363,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton3.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton4.Top + RadioButton4.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton3.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton3.Checked = True
                                 Case 3
                                     RadioButton4.Text = strValues(intLoop1)
                                     If RadioButton4.Width + RadioButton4.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton4.Width + RadioButton4.Left * 2
@@ -371,7 +371,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton4.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton5.Top + RadioButton5.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton4.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton4.Checked = True
                                 Case 4
                                     RadioButton5.Text = strValues(intLoop1)
                                     If RadioButton5.Width + RadioButton5.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton5.Width + RadioButton5.Left * 2
@@ -379,7 +379,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton5.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton6.Top + RadioButton6.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton5.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton5.Checked = True
                                 Case 5
                                     RadioButton6.Text = strValues(intLoop1)
                                     If RadioButton6.Width + RadioButton6.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton6.Width + RadioButton6.Left * 2
@@ -387,7 +387,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton6.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton7.Top + RadioButton7.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton6.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton6.Checked = True
                                 Case 6
                                     RadioButton7.Text = strValues(intLoop1)
                                     If RadioButton7.Width + RadioButton7.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton7.Width + RadioButton7.Left * 2
@@ -395,7 +395,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton7.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton8.Top + RadioButton8.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton7.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton7.Checked = True
                                 Case 7
                                     RadioButton8.Text = strValues(intLoop1)
                                     If RadioButton8.Width + RadioButton8.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton8.Width + RadioButton8.Left * 2
@@ -403,7 +403,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton8.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton9.Top + RadioButton9.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton8.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton8.Checked = True
                                 Case 8
                                     RadioButton9.Text = strValues(intLoop1)
                                     If RadioButton9.Width + RadioButton9.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton9.Width + RadioButton9.Left * 2
@@ -411,7 +411,7 @@ Friend NotInheritable Class AnyDlg
                                     RadioButton9.TabIndex = intLoop2
                                     grpOptions.Height = RadioButton10.Top + RadioButton10.Height
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton9.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton9.Checked = True
                                 Case 9
                                     RadioButton10.Text = strValues(intLoop1)
                                     If RadioButton10.Width + RadioButton10.Left * 2 > grpOptions.Width Then grpOptions.Width = RadioButton10.Width + RadioButton10.Left * 2
@@ -421,7 +421,7 @@ Friend NotInheritable Class AnyDlg
                                     ' instead: 242 + 34 = 276.
                                     grpOptions.Height = RadioButton10.Top + (RadioButton10.Height * 2)
                                     'If current value is present and matches, select it
-                                    If strValues(intLoop1) = _currentValue Then RadioButton10.Select()
+                                    If strValues(intLoop1) = _currentValue Then RadioButton10.Checked = True
                             End Select
                             intLoop2 += 1
                         End If
@@ -784,7 +784,8 @@ Friend NotInheritable Class AnyDlg
         'Confirm data in fields, where required, then continue:
         If ValidateInput() = False Then
             ' Setting None keeps the modal dialog open, so the user can correct the field that
-            ' ValidateInput just focused.
+            ' ValidateInput just focused. OK has no DialogResult of its own, which Mono would
+            ' apply, closing the dialog, before this handler runs.
             Me.DialogResult = DialogResult.None
         Else
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -969,10 +970,14 @@ Friend NotInheritable Class AnyDlg
                     txtRangeStart.Text = txtRangeStart.Text.Trim
                     If txtRangeStart.Text.Length = 0 Then
                         Any.ShowErrorMessage("Please enter the Start Range value.")
+                        txtRangeStart.Select()
+                        Return False
                     End If
                     txtRangeEnd.Text = txtRangeEnd.Text.Trim
                     If txtRangeEnd.Text.Length = 0 Then
                         Any.ShowErrorMessage("Please enter the End Range value.")
+                        txtRangeEnd.Select()
+                        Return False
                     End If
                     ' Example: start " 10 " and end "20" store "10|20".
                     _returnValues = txtRangeStart.Text + _delimPipe + txtRangeEnd.Text
