@@ -69,12 +69,13 @@ Public Class DataRulesTests
 
     <Fact>
     Public Sub UpdateFormulasRunsOverGridRows()
-        Using grid As New DataGridView With {.ColumnCount = 2, .AllowUserToAddRows = False}
-            For Each qty In {"0", "2", "5", "0"}
+        ' Every record row, the first one too; the new-row line stays out.
+        Using grid As New DataGridView With {.ColumnCount = 2}
+            For Each qty In {"1", "2", "5"}
                 grid.Rows.Add(qty, "")
             Next
             Assert.True(AnyFormulas.UpdateFormulas(grid, {"", "@Number([Qty] * 3)"}, {"Qty", "Triple"}, ""))
-            Assert.Equal({"", "6", "15", ""}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+            Assert.Equal({"3", "6", "15", ""}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(1).Value)))
         End Using
     End Sub
 
@@ -121,19 +122,25 @@ Public Class DataRulesTests
             Assert.StartsWith("The value, '20 must be a number", d.Messages(1))
         End Using
 
-        Using grid As New DataGridView With {.ColumnCount = 2, .AllowUserToAddRows = False}
-            For Each row In {({"h", "h"}), ({"", "x"}), ({"b", "12"}), ({"f", "f"})}
-                grid.Rows.Add(row)
-            Next
+        ' A grid with its new-row line: the first record row is checked like the others.
+        Using grid As New DataGridView With {.ColumnCount = 2}
+            grid.Rows.Add("", "15")
+            grid.Rows.Add("b", "x")
+            Using d As New Dialogs(Dialogs.Click("OK"), Dialogs.Click("OK"))
+                Assert.False(AnyValidate.ValidateRequiredFields(grid, {"1", "0"}, {"Code", "Qty"}))
+                Assert.False(AnyValidate.ValidateRangeValues(grid, {"", "1|10"}, {"VARCHAR", "INT"}, {"", ""}))
+                Assert.Equal({"The field, 'Code, is a required field; please enter a value.",
+                              "The value, '15 must be a number equal to or greater than 1 and equal to or less than 10."}, d.Messages)
+            End Using
             Assert.True(AnyValidate.ValidateDefaultValues(grid, {"dflt", ""}, {"VARCHAR", "INT"}))
-            Assert.Equal("dflt", grid.Rows(1).Cells(0).Value)
+            Assert.Equal("dflt", grid.Rows(0).Cells(0).Value)
             Assert.True(AnyValidate.ValidateDataTypes(grid, {"VARCHAR", "INT"}, {"", ""}, True))
             Assert.Equal(0, grid.Rows(1).Cells(1).Value)
             Assert.True(AnyValidate.ValidateRangeValues(grid, {"", "1|10"}, {"VARCHAR", "INT"}, {"", ""}, True))
-            Assert.Equal({1.0, 10.0}, {CDbl(grid.Rows(1).Cells(1).Value), CDbl(grid.Rows(2).Cells(1).Value)})
-            grid.Rows(1).Cells(0).Value = ""
+            Assert.Equal({10.0, 1.0}, {CDbl(grid.Rows(0).Cells(1).Value), CDbl(grid.Rows(1).Cells(1).Value)})
+            grid.Rows(0).Cells(0).Value = ""
             Assert.True(AnyValidate.ValidateRequiredFields(grid, {"1", "0"}, {"Code", "Qty"}, True))
-            Assert.Equal("Code#2", grid.Rows(1).Cells(0).Value)
+            Assert.Equal("Code#1", grid.Rows(0).Cells(0).Value)
         End Using
     End Sub
 
@@ -180,11 +187,18 @@ Public Class DataRulesTests
     End Sub
 
     <Fact>
-    Public Sub BizDsnKeepsSectionsWithBracketsWhole()
+    Public Sub BizDsnReadsTheNamedSectionWhole()
         IO.File.WriteAllText(_file, "[[ITEMS]]" & vbCrLf & "fldnames=A|B" & vbCrLf & "fldformulas=|@Number([A] * 2)" & vbCrLf & "fldreqs=1|0" & vbCrLf)
         Dim dsn As New BizDsn
         Assert.True(dsn.InitializeDesignObject("ITEMS", _file, "", ""))
         Assert.Equal("1|0", dsn.FieldReqs)
+
+        ' A section whose name begins another's, in a file whose lines end in LF alone.
+        IO.File.WriteAllText(_file, String.Join(vbLf, {"[[INVOICE_LINES]]", "fldnames=LineNo|Item", "fldsorts=LineNo|0",
+                                                       "[[INVOICE]]", "fldnames=InvNo|Customer", "fldsorts=InvNo|0", "dupcheck=InvNo", ""}))
+        dsn = New BizDsn
+        Assert.True(dsn.InitializeDesignObject("INVOICE", _file, "", ""))
+        Assert.Equal({"InvNo|Customer", "InvNo|0", "InvNo"}, {dsn.FieldNames, dsn.FieldSorts, dsn.DuplicateCheck})
     End Sub
 
     <Fact>

@@ -132,10 +132,10 @@ Public NotInheritable Class AnyFormulas
         ReDim recordAry(0, fldFormulaAry.GetUpperBound(0))
 
         Try
-            ' Grid row 0 and the last row are never processed, and with fewer than three rows
-            ' nothing runs and the result is True. In a grid that allows adding rows, the last row
-            ' is the new-row placeholder.
-            For rowIndex = 1 To dataGrid.RowCount - 2
+            ' The last row is never processed, and with fewer than two rows nothing runs and the
+            ' result is True. In a grid that allows adding rows, the last row is the new-row
+            ' placeholder.
+            For rowIndex = 0 To dataGrid.RowCount - 2
                 'Get one record at a time
                 For colIndex = 0 To dataGrid.ColumnCount - 1
                     recordAry(0, colIndex) = dataGrid.Rows(rowIndex).Cells(colIndex).Value

@@ -133,9 +133,9 @@ Public NotInheritable Class AnyValidate
       Dim fldNum As Integer = 0
 
       Try
-         ' Rows 0 and RowCount - 1 are never visited. With 5 grid rows only rows 1 to 3 get
-         ' defaults, and with 2 rows or fewer the loop body does not run.
-         For rowNum = 1 To dataGrid.RowCount - 2
+         ' Row RowCount - 1 is never visited. With 5 grid rows rows 0 to 3 get defaults, and with
+         ' 1 row or fewer the loop body does not run.
+         For rowNum = 0 To dataGrid.RowCount - 2
             For fldNum = 0 To fldDefaultAry.GetUpperBound(0)
                ' A cell whose Value is Nothing throws on ToString and stops the pass with False.
                ' Rows already handled keep their defaults.
@@ -245,9 +245,9 @@ Public NotInheritable Class AnyValidate
       Dim fldNum As Integer = 0
 
       Try
-         ' Same row window as the grid default pass, rows 1 to Rows.Count - 2. The silent
-         ' placeholder uses rowNum + 1, so the first row checked gets "#2".
-         For rowNum = 1 To dataGrid.Rows.Count - 2
+         ' Same row window as the grid default pass, rows 0 to Rows.Count - 2. The silent
+         ' placeholder uses rowNum + 1, so the first row checked gets "#1".
+         For rowNum = 0 To dataGrid.Rows.Count - 2
             For fldNum = 0 To fldReqAry.GetUpperBound(0)
                If fldReqAry(fldNum) = "1" AndAlso dataGrid.Rows(rowNum).Cells(fldNum).Value.ToString.Length = 0 Then
                   If Not isSilent Then
@@ -380,8 +380,8 @@ Public NotInheritable Class AnyValidate
       Dim fldNum As Integer = 0
 
       Try
-         ' Same row window as the other grid overloads: rows 1 to Rows.Count - 2.
-         For rowNum = 1 To dataGrid.Rows.Count - 2
+         ' Same row window as the other grid overloads: rows 0 to Rows.Count - 2.
+         For rowNum = 0 To dataGrid.Rows.Count - 2
             For fldNum = 0 To fldTypeAry.GetUpperBound(0)
                If fldFormulaAry(fldNum).Length = 0 Then
                   ' Assign cell value to variable since cast limited to primatives
@@ -621,8 +621,8 @@ Public NotInheritable Class AnyValidate
       Dim fldNum As Integer = 0
 
       Try
-         ' Same row window as the other grid overloads: rows 1 to Rows.Count - 2.
-         For rowNum = 1 To dataGrid.Rows.Count - 2
+         ' Same row window as the other grid overloads: rows 0 to Rows.Count - 2.
+         For rowNum = 0 To dataGrid.Rows.Count - 2
             For fldNum = 0 To fldRangeAry.GetUpperBound(0)
                If fldRangeAry(fldNum).Length > 0 And fldFormulaAry(fldNum).Length = 0 Then
                   ' Assign cell value to variable since cast limited to primatives

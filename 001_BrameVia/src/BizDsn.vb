@@ -231,7 +231,7 @@ Public Class BizDsn
             tempConfigInfo = Me.ReadTableInfoFromConfigFile("SYSTEM_GLOBAL")
             If tempConfigInfo.Length > 0 Then
                 ' split the config table into it's individual records
-                tempAry = tempConfigInfo.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                tempAry = tempConfigInfo.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                 For nn = 0 To tempAry.GetUpperBound(0)
                     ' strip beginning and ending spaces from the record 
                     ' -- this should never exist, but will help with development
@@ -355,7 +355,7 @@ Public Class BizDsn
             tempConfigInfo = Me.ReadTableInfoFromConfigFile("SYSTEM_LICENSE")
             If tempConfigInfo.Length > 0 Then
                 ' split the config table into it's individual records
-                tempAry = tempConfigInfo.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                tempAry = tempConfigInfo.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                 For nn = 0 To tempAry.GetUpperBound(0)
                     ' strip beginning and ending spaces from the record 
                     ' -- this should never exist, but will help with development
@@ -817,7 +817,7 @@ Public Class BizDsn
 
             tempRecord = ReadTableInfoFromConfigFile(otherTable)
             If tempRecord.Length > 0 Then
-                calcAry = tempRecord.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                calcAry = tempRecord.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                 For nn As Integer = 0 To calcAry.GetUpperBound(0)
                     tempRecUpr = calcAry(nn)
                     tempRecord = (calcAry(nn)).ToLower()
@@ -978,7 +978,7 @@ Public Class BizDsn
         Try
             tempInput = ReadTableInfoFromConfigFile(_tableName)
             If tempInput.Length > 0 Then
-                calcAry = tempInput.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                calcAry = tempInput.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                 For nn = 0 To calcAry.GetUpperBound(0)
                     ' Lines starting with an apostrophe are comment lines and are skipped. The
                     ' test runs before trimming, so an apostrophe after leading spaces is parsed
@@ -1055,8 +1055,8 @@ Public Class BizDsn
     ''' <summary>
     ''' Reads the whole file on every call and returns the text of one [[name]] section. It returns
     ''' an empty string when no file name is set, the marker is missing, or reading fails. The
-    ''' marker test is case-sensitive, while the piece chosen after splitting only needs to begin
-    ''' with the table name in any case; the first such piece wins.
+    ''' marker test is case-sensitive, while the piece chosen after splitting must begin with the
+    ''' table name and its "]]" in any case; the first such piece wins.
     ''' </summary>
     Private Function ReadTableInfoFromConfigFile(ByVal tblName As String) As String
         ' Get configuration info by table name
@@ -1073,7 +1073,7 @@ Public Class BizDsn
                 If rawFile.Contains(tempTable) Then
                     tableAry = rawFile.Split(New String() {_tblLeftBracket}, StringSplitOptions.None)
                     For ii As Integer = 0 To tableAry.GetUpperBound(0)
-                        If tableAry(ii).ToUpper.StartsWith(tblName.ToUpper) Then
+                        If tableAry(ii).ToUpper.StartsWith(tblName.ToUpper & _tblRightBracket) Then
                             tblInfo = tableAry(ii)
                             Exit For
                         End If
