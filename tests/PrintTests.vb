@@ -52,12 +52,31 @@ Public Class PrintTests
         Assert.Equal(expected, shown(8))
     End Sub
 
+    <Theory>
+    <InlineData("5|120|80|100|40", "sum", "TOTAL 345.00")>
+    <InlineData("5|120|80|100|40", "max", "MAXIMUM 120.00")>
+    <InlineData("5|0|3", "min", "MINIMUM 0.00")>
+    <InlineData("-5|0|-3", "max", "MAXIMUM 0.00")>
+    Public Sub PrintArraySummaryTakesWideFiguresAndZeros(quantities As String, summary As String, expected As String)
+        Dim qty = quantities.Split("|"c)
+        Dim data(qty.Length - 1, 1) As Object
+        For i = 0 To qty.Length - 1
+            data(i, 0) = "Item" & i
+            data(i, 1) = qty(i)
+        Next
+        Using answers As New Dialogs()
+            Dim shown = Lines(Printed.Pages(Sub() AnyPrint.PrintArray(data, "Item|Qty", "VARCHAR|INT", "Stock", True, summary, False)))
+            Assert.Empty(answers.Messages)
+            Assert.Equal(expected, shown(shown.Length - 2))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PrintDocumentPutsNamesBesideOrAboveValues()
-        Dim beside = Lines(Printed.Pages(Sub() AnyPrint.PrintDocument("Order_No|Status", "1042|Open", "Order", False, 0)))
+        Dim beside = Lines(Printed.Pages(Sub() AnyPrint.PrintDocument("Order_No|Customer|Status", "1042|Ada Lovelace|Open", "Order", False, 0)))
         Assert.Contains("Order", beside)
-        Assert.Contains(beside, Function(l) l.StartsWith("Order") AndAlso l.EndsWith("1042"))
-        Assert.Contains("Status: Open", beside)
+        ' Printed at the fonts' own size, each name stands apart from its value.
+        Assert.Equal({"Order No: 1042", "Customer: Ada Lovelace", "Status: Open"}, beside.Skip(1).Take(3))
         Dim above = Lines(Printed.Pages(Sub() AnyPrint.PrintDocument("Order_No|Status", "1042|Open", "Order", False, 1)))
         Assert.Equal({"Order No", "1042", "Status", "Open"}, above.SkipWhile(Function(l) l <> "Order No").Take(4))
     End Sub
@@ -78,6 +97,30 @@ Public Class PrintTests
             Assert.Contains("Person 1 10", shown)
             Assert.Contains("Person 120 1200", shown)
             Assert.Contains(shown, Function(l) l.Contains("Page Footer"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintDataGridViewPrintsTallRowsAndEmptyCellsOnce()
+        Using grid As New DataGridView With {.ColumnCount = 2}
+            grid.Columns(0).Name = "Name"
+            grid.Columns(1).Name = "Notes"
+            grid.Columns(1).Width = 200
+            For i = 1 To 150
+                grid.Rows.Add("Person " & i, If(i Mod 10 = 0, String.Join(" ", Enumerable.Repeat("a note that wraps", 10)), "note " & i))
+            Next
+            grid.Rows(6).Cells(1).Value = Nothing
+            Dim shown As String()
+            Using answers As New Dialogs(), document As New AnyPrintDVG(grid) With {.ReportTitle = "People"}
+                ' A job that never ends is stopped after half a minute, and fails below.
+                Dim deadline = Date.Now.AddSeconds(30)
+                AddHandler document.PrintPage, Sub(sender, e) e.HasMorePages = e.HasMorePages AndAlso Date.Now < deadline
+                shown = Lines(Printed.Pages(AddressOf document.Print))
+                Assert.Empty(answers.Messages)
+            End Using
+            Dim people = shown.Select(Function(l) Text.RegularExpressions.Regex.Match(l, "^Person \d+").Value).Where(Function(p) p.Length > 0)
+            Assert.Equal(Enumerable.Range(1, 150).Select(Function(i) "Person " & i), people)
+            Assert.Contains("Person 7", shown)
         End Using
     End Sub
 

@@ -667,10 +667,11 @@ Public NotInheritable Class AnyPrint
                             If IsNumeric(summData) Then 'Convert strings so that we can add numerical columns
                                 summDataTot(i) = summDataTot(i) + Double.Parse(summData) 'Get running totals in case user wants Sum/Avg
 
-                                If Double.Parse(summData) > summDataMax(i) Or summDataMax(i) = 0 Then
+                                ' The first cell counted sets both, so a 0 is a value like any other.
+                                If Double.Parse(summData) > summDataMax(i) Or summDataCnt(i) = 1 Then
                                     summDataMax(i) = Double.Parse(summData)
                                 End If
-                                If Double.Parse(summData) < summDataMin(i) Or summDataMin(i) = 0 Then
+                                If Double.Parse(summData) < summDataMin(i) Or summDataCnt(i) = 1 Then
                                     summDataMin(i) = Double.Parse(summData)
                                 End If
 
@@ -748,7 +749,9 @@ Public NotInheritable Class AnyPrint
                                 summData = FormatNumber(summDataMin(x), 2).ToString
                         End Select
                         fieldLngth = summData.Length
-                        fieldLngth = widthAry(x) - fieldLngth
+                        ' A figure as wide as its column or wider keeps one space before it and
+                        ' takes the room it needs.
+                        fieldLngth = Math.Max(widthAry(x) - fieldLngth, 1)
                         colData = ""
                         colData = colData.PadLeft(fieldLngth) 'Pad column dra with spaces
                         'Add spaces to left of value if it's numeric

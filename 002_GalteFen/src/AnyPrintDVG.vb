@@ -42,6 +42,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
     Private _columnTo As Short=0        'last column by page
     Private _rowFrom As Short=0         'first row for a given page
     Private _rowTo As Short=0           'last row for a given page
+    Private _nextRowFrom As Integer = 0 'first row of the next band of pages
 
     'user-defined variables
     Private _dataGridView As DataGridView=Nothing   'the DataGridView object that represents the
@@ -223,12 +224,14 @@ Public Class AnyPrintDVG : Inherits PrintDocument
         Dim fractionBestFit As Single
         
         Try
-            ' All drawing coordinates below are in printer pixels, hence the DPI conversions. Mono
-            ' places printed text in points whatever the page unit, so a printed page is drawn in
-            ' points, 72 to the inch; the preview keeps the printer's pixels.
-            Dim dpiX As Single = If(PrintController.IsPreview, e.Graphics.DpiX, 72.0F)
-            Dim dpiY As Single = If(PrintController.IsPreview, e.Graphics.DpiY, 72.0F)
+            ' All drawing coordinates below are in printer pixels, hence the DPI conversions. Mono's
+            ' printed page draws in points whatever the page unit, and clips in the page unit, while
+            ' it sizes text in 96 DPI pixels, so a printed page is set in points and drawn in 96 DPI
+            ' pixels scaled to points (72 / 96); the preview keeps the printer's pixels.
+            Dim dpiX As Single = If(PrintController.IsPreview, e.Graphics.DpiX, 96.0F)
+            Dim dpiY As Single = If(PrintController.IsPreview, e.Graphics.DpiY, 96.0F)
             e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
+            If Not PrintController.IsPreview Then e.Graphics.ScaleTransform(0.75F, 0.75F)
             'print once to get counts
             If _pageCount = 0 Then
                 _colCount = GetColCount()
@@ -531,7 +534,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                     i = 0
                     For col = _columnFrom To _columnTo
                         If _colWidths(col) > 0 And myRow.Cells.Count > col Then
-                            printString = myRow.Cells(col).Value.ToString
+                            ' An empty cell's Value is Nothing and prints blank.
+                            printString = Convert.ToString(myRow.Cells(col).Value)
                             myFont = _gridFont 'reassign each cell
                             If _useGridFormatting Then myFont = _
                                     myRow.Cells(col).Style.Font
@@ -548,10 +552,11 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                         End If
                     Next col
                     'cancel for loop if actual row height goes out of bounds
-                    ' yStart counts from the page's edge, _pageHeight from the top margin.
-                    If _rowHeight + yStart > _pageHeight + topPageMargin Then
-                        _pageCount -= 1 'set the last row to the next page
-                        _rowFrom = row
+                    ' yStart counts from the page's edge, _pageHeight from the top margin. This row
+                    ' and the rest of the band move on to the next band of pages; a row taller than
+                    ' a whole page is printed where it starts.
+                    If _rowHeight + yStart > _pageHeight + topPageMargin And row > _rowFrom Then
+                        _nextRowFrom = Math.Min(_nextRowFrom, row)
                         Exit For
                     End If
 
@@ -607,6 +612,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
             Next row  'end for row
 
             'if at end then don't use loop logic
+            ' Rows moved on by taller rows can need one more band of pages.
+            If _pageCount >= _pagesHigh * _pagesWide And _nextRowFrom < _dataGridView.Rows.Count Then _pagesHigh += 1
             If _pageCount >= _pagesHigh * _pagesWide Then
                 e.HasMorePages = False
                 If _compressToPage Then
@@ -823,18 +830,21 @@ Public Class AnyPrintDVG : Inherits PrintDocument
         _columnTo = _columnRange(RowToUse,1)   'set the ending column
 
         'determine starting and ending rows (relative)
+        ' Each band of rows is set on its first column page, and its other column pages print the
+        ' same rows.
         If pageToUse = 1 Then
             'Page 1
             _rowFrom = 0
             _rowTo = _rowsFirstPage - 1
-        Else
-            'Pages 2 - to end
-            _rowFrom = (pageToUse - 2) * _rowsPerPage + _rowsFirstPage
+        ElseIf RowToUse = 1 Then
+            'Pages 2 - to end, from the first row the band before did not print
+            _rowFrom = _nextRowFrom
             _rowTo = _rowFrom + _rowsPerPage - 1
         End If
 
         'adjust for end of page setting
         If _rowTo > _dataGridView.Rows.Count - 1 Then _rowTo = _dataGridView.Rows.count - 1
+        If RowToUse = 1 Then _nextRowFrom = _rowTo + 1
     End Sub
 
     ''' <summary>
