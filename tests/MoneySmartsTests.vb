@@ -231,18 +231,17 @@ Public Class MoneySmartsTests
     Public Sub M9_AboutBoxAdminEntryMakesKeyCodes()
         StartEvaluating()
         Dim version As String = ""
-        Dim inner As Dialogs = Nothing
+        ' One queue of answers, in the order the dialogs open: the About box, whose hidden label is
+        ' double-clicked, then the password, the application's name, the number of codes and the
+        ' message. (A second Dialogs beside this one raced it for each input box.)
         Dim d = Press("btnAbout", Sub(f)
                                       version = Dialogs.Named(Of Label)(f, "LabelVersion").Text
-                                      inner = New Dialogs(Dialogs.Type("what do you want?"), Dialogs.Type("MoneySmarts"), Dialogs.Type("2"), Dialogs.Click("OK"))
-                                      Dim label = Dialogs.Named(Of Label)(f, "lblBackDoor")
-                                      Dialogs.DoubleClick(label)
-                                      inner.Dispose()
+                                      Dialogs.DoubleClick(Dialogs.Named(Of Label)(f, "lblBackDoor"))
                                       Dialogs.Click("OK")(f)
-                                  End Sub)
+                                  End Sub, Dialogs.Type("what do you want?"), Dialogs.Type("MoneySmarts"), Dialogs.Type("2"), Dialogs.Click("OK"))
         Assert.StartsWith("About ", d.Messages(0))
         Assert.StartsWith("Version ", version)
-        Assert.Equal("The keycodes have been copied to the Windows Clipboard.", inner.Messages(3))
+        Assert.Equal("The keycodes have been copied to the Windows Clipboard.", d.Messages(4))
         Dim codes = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.None)
         Assert.Equal(2, codes.Length)
         Assert.All(codes, Sub(c) Assert.Matches("^MONEYSMARTS\t[0-9A-F]{32}$", c))
