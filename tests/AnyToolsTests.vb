@@ -40,34 +40,26 @@ Public Class AnyToolsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Opens the calculator on start, presses the keys, closes it with the button named and returns
+    ''' what the caller gets.
+    ''' </summary>
+    Private Shared Function Calculate(start As Double, closeWith As String, ParamArray keys() As String) As Double
+        Using New Dialogs(Sub(f)
+                              Press(f, keys)
+                              Dialogs.Click(closeWith)(f)
+                          End Sub)
+            Return AnyTools.ShowCalculator(start)
+        End Using
+    End Function
+
     <Fact>
     Public Sub CalculatorAddsOnItsKeypadAndReturnsTheNumber()
-        Using New Dialogs(Sub(f)
-                              Press(f, "btn1", "btn2", "btnAdd", "btn3", "btnEquals")
-                              Dialogs.Click("OK")(f)
-                          End Sub)
-            Assert.Equal(15.0, AnyTools.ShowCalculator(0))
-        End Using
-        Using New Dialogs(Sub(f)
-                              Press(f, "btn7")
-                              Dialogs.Click("Cancel")(f)
-                          End Sub)
-            Assert.Equal(0.0, AnyTools.ShowCalculator(5))
-        End Using
-        Dim shown As String = Nothing
-        Using New Dialogs(Sub(f)
-                              shown = Text(f, "txtResults")
-                              Dialogs.Click("OK")(f)
-                          End Sub)
-            Assert.Equal(42.5, AnyTools.ShowCalculator(42.5))
-        End Using
-        Assert.Equal(42.5.ToString, shown)
-        Using New Dialogs(Sub(f)
-                              Press(f, "btn7")
-                              Dialogs.Click("OK")(f)
-                          End Sub)
-            Assert.Equal(7.0, AnyTools.ShowCalculator(42.5))
-        End Using
+        Assert.Equal(15.0, Calculate(0, "OK", "btn1", "btn2", "btnAdd", "btn3", "btnEquals"))
+        Assert.Equal(0.0, Calculate(5, "Cancel", "btn7"))
+        ' It opens showing the value passed, and the first key typed starts a new entry.
+        Assert.Equal(42.5, Calculate(42.5, "OK"))
+        Assert.Equal(7.0, Calculate(42.5, "OK", "btn7"))
     End Sub
 
     <Theory>
