@@ -224,14 +224,10 @@ Public Class AnyPrintDVG : Inherits PrintDocument
         Dim fractionBestFit As Single
         
         Try
-            ' All drawing coordinates below are in printer pixels, hence the DPI conversions. Mono's
-            ' printed page draws in points whatever the page unit, and clips in the page unit, while
-            ' it sizes text in 96 DPI pixels, so a printed page is set in points and drawn in 96 DPI
-            ' pixels scaled to points (72 / 96); the preview keeps the printer's pixels.
-            Dim dpiX As Single = If(PrintController.IsPreview, e.Graphics.DpiX, 96.0F)
-            Dim dpiY As Single = If(PrintController.IsPreview, e.Graphics.DpiY, 96.0F)
-            e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
-            If Not PrintController.IsPreview Then e.Graphics.ScaleTransform(0.75F, 0.75F)
+            ' All drawing coordinates below are in printer pixels, hence the DPI conversions.
+            Dim dpi As SizeF = AnyPrint.SetUpPrintedPage(e, PrintController.IsPreview)
+            Dim dpiX As Single = dpi.Width
+            Dim dpiY As Single = dpi.Height
             'print once to get counts
             If _pageCount = 0 Then
                 _colCount = GetColCount()

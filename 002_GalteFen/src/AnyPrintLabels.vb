@@ -181,14 +181,9 @@ Public Class AnyPrintLabels
 
         Try
 
-            ' Mono's printed page draws in points whatever the page unit, and clips in the page
-            ' unit, while it sizes text in 96 DPI pixels, so a printed page is set in points and
-            ' drawn in 96 DPI pixels scaled to points (72 / 96); the preview keeps the printer's
-            ' pixels.
-            _dpiX = If(PrintController.IsPreview, e.Graphics.DpiX, 96.0F)
-            _dpiY = If(PrintController.IsPreview, e.Graphics.DpiY, 96.0F)
-            e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
-            If Not PrintController.IsPreview Then e.Graphics.ScaleTransform(0.75F, 0.75F)
+            Dim dpi As SizeF = AnyPrint.SetUpPrintedPage(e, PrintController.IsPreview)
+            _dpiX = dpi.Width
+            _dpiY = dpi.Height
             ' Layout is computed only on the first page of a run. BeginDocPrint resets
             ' _pageCount, so each preview or print recomputes it.
             If _pageCount = 0 Then
