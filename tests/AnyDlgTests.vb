@@ -31,12 +31,7 @@ Public Class AnyDlgTests
     Private Shared Function ThenLater(first As Action(Of Form), [next] As Action(Of Form)) As Action(Of Form)
         Return Sub(f)
                    first(f)
-                   Dim later As New Timer With {.Interval = 300}
-                   AddHandler later.Tick, Sub()
-                                              later.Dispose()
-                                              If f.Visible Then [next](f)
-                                          End Sub
-                   later.Start()
+                   Dialogs.Later(300, f, [next])
                End Sub
     End Function
 

@@ -51,16 +51,19 @@ Public NotInheritable Class Dialogs
                    Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    Find(Of Button)(f, Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                    ' Mono's file dialog can miss a click while it still fills its view: click again.
-                   If f.Visible Then
-                       Dim again As New Timer With {.Interval = 200}
-                       AddHandler again.Tick, Sub()
-                                                  again.Dispose()
-                                                  If f.Visible Then ChooseFile(path)(f)
-                                              End Sub
-                       again.Start()
-                   End If
+                   If f.Visible Then Later(200, f, ChooseFile(path))
                End Sub
     End Function
+
+    ''' <summary>Answers the dialog again after the given milliseconds, if it is still open then.</summary>
+    Public Shared Sub Later(milliseconds As Integer, f As Form, answer As Action(Of Form))
+        Dim timer As New Timer With {.Interval = milliseconds}
+        AddHandler timer.Tick, Sub()
+                                   timer.Dispose()
+                                   If f.Visible Then answer(f)
+                               End Sub
+        timer.Start()
+    End Sub
 
     ''' <summary>Double-clicks a control, as a user's double-click raises it.</summary>
     Public Shared Sub DoubleClick(target As Control)
