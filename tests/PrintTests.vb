@@ -153,6 +153,26 @@ Public Class PrintTests
         Assert.Contains("Label 35", pages(1))
     End Sub
 
+    ''' <summary>A page's words' left edge and tallest height, in points.</summary>
+    Private Shared Function LeftAndHeight(page As String) As Double()
+        Dim words = Text.RegularExpressions.Regex.Matches(page, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""[\d.]+"" yMax=""([\d.]+)""").Cast(Of Text.RegularExpressions.Match)()
+        Return {words.Min(Function(w) CDbl(w.Groups(1).Value)), words.Max(Function(w) CDbl(w.Groups(3).Value) - CDbl(w.Groups(2).Value))}
+    End Function
+
+    <Fact>
+    Public Sub PrintedPagesAfterTheFirstAreLaidOutAsTheFirst()
+        Dim text = String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "Line " & i))
+        Dim labels = Enumerable.Range(1, 35).Select(Function(i) "Label " & i).ToArray()
+        For Each job As Action In {Sub() AnyPrint.PrintText(text, False), Sub() AnyPrint.PrintLabels(labels, New Font("Arial", 10), "Black", False, 5, rowsPerPage:=10, colsPerPage:=3)}
+            Dim pages = Printed.Pages(job, boxes:=True)
+            Dim first = LeftAndHeight(pages(0))
+            For Each page In pages.Skip(1).Where(Function(p) p.Contains("<word"))
+                Assert.Equal(first(0), LeftAndHeight(page)(0), 1)
+                Assert.Equal(first(1), LeftAndHeight(page)(1), 1)
+            Next
+        Next
+    End Sub
+
     <Fact>
     Public Sub PrintersAreListedAndSetupReturnsItsSettings()
         Assert.True(AnyPrint.PrinterExists())

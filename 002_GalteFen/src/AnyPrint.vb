@@ -801,12 +801,13 @@ Public NotInheritable Class AnyPrint
     ''' Sets a page up to be drawn in printer pixels and returns the pixels to the inch. Mono's
     ''' printed page draws in points whatever the page unit, and clips in the page unit, while it
     ''' sizes text in 96 DPI pixels, so a printed page is set in points and drawn in 96 DPI pixels
-    ''' scaled to points (72 / 96); the preview keeps the printer's pixels.
+    ''' scaled to points (72 / 96), a scale set anew on each page, as Mono's printed pages share
+    ''' one Graphics whose transform carries over; the preview keeps the printer's pixels.
     ''' </summary>
     Friend Shared Function SetUpPrintedPage(e As Printing.PrintPageEventArgs, isPreview As Boolean) As SizeF
         e.Graphics.PageUnit = If(isPreview, GraphicsUnit.Pixel, GraphicsUnit.Point)
         If isPreview Then Return New SizeF(e.Graphics.DpiX, e.Graphics.DpiY)
-        e.Graphics.ScaleTransform(0.75F, 0.75F)
+        e.Graphics.Transform = New Drawing2D.Matrix(0.75F, 0, 0, 0.75F, 0, 0)
         Return New SizeF(96.0F, 96.0F)
     End Function
 

@@ -50,10 +50,11 @@ Public Class AnyPrintTxt
     Private Sub PrintDocPage(ByVal Sender As System.Object, ByVal e As PrintPageEventArgs) Handles MyBase.PrintPage
         ' Margins come in hundredths of an inch. Mono's printed page draws in points whatever the
         ' page unit, while it sizes text in 96 DPI pixels, so a printed page is set in points and
-        ' drawn in 96 DPI pixels scaled to points (72 / 96); its preview needs the display unit.
+        ' drawn in 96 DPI pixels scaled to points (72 / 96), set anew as the pages share one Graphics
+        ' whose transform carries over; its preview needs the display unit.
         Dim scale As Single = If(PrintController.IsPreview, 1.0F, 0.96F)
         e.Graphics.PageUnit = If(PrintController.IsPreview, GraphicsUnit.Display, GraphicsUnit.Point)
-        If Not PrintController.IsPreview Then e.Graphics.ScaleTransform(0.75F, 0.75F)
+        If Not PrintController.IsPreview Then e.Graphics.Transform = New Drawing2D.Matrix(0.75F, 0, 0, 0.75F, 0, 0)
         Dim margins As New RectangleF(e.MarginBounds.Left * scale, e.MarginBounds.Top * scale, e.MarginBounds.Width * scale, e.MarginBounds.Height * scale)
         ' The font's line height in the unit drawn in, 96 DPI pixels when printed.
         Dim lineHeight As Single = If(PrintController.IsPreview, _documentFont.GetHeight(e.Graphics), _documentFont.GetHeight(96.0F))
