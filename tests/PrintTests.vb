@@ -167,8 +167,9 @@ Public Class PrintTests
             Dim pages = Printed.Pages(job, boxes:=True)
             Dim first = LeftAndHeight(pages(0))
             For Each page In pages.Skip(1).Where(Function(p) p.Contains("<word"))
-                Assert.Equal(first(0), LeftAndHeight(page)(0), 1)
-                Assert.Equal(first(1), LeftAndHeight(page)(1), 1)
+                Dim later = LeftAndHeight(page)
+                Assert.Equal(first(0), later(0), 1)
+                Assert.Equal(first(1), later(1), 1)
             Next
         Next
     End Sub
