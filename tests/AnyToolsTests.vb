@@ -70,6 +70,7 @@ Public Class AnyToolsTests
     <InlineData("1 . 5 * 4 =", "6")>
     <InlineData("200 * 10 %", "20")>
     <InlineData("5 +/-", "-5")>
+    <InlineData("12 + 5 +/- =", "7")>
     <InlineData("8 / 0 =", "Infinity")>
     <InlineData("4 + 6 CE 1 =", "5")>
     <InlineData("4 + 6 C", "")>
@@ -123,6 +124,7 @@ Public Class AnyToolsTests
     <Theory>
     <InlineData("", "6", "1", "Please enter the Loan Amount.")>
     <InlineData("10000", "6", "1.5", "Please enter a full year value.")>
+    <InlineData("10000", "6", "0", "Please enter the number of years for this loan.")>
     Public Sub FinanceReportsABadField(amount As String, rate As String, years As String, message As String)
         Using d As New Dialogs(Sub(f)
                                    Dialogs.Named(Of TextBox)(f, "txtLoanAmt").Text = amount

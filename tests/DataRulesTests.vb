@@ -46,9 +46,10 @@ Public Class DataRulesTests
 
     <Fact>
     Public Sub UpdateFormulasFillsEachFormulaFamily()
-        Dim names = {"ID", "Qty", "Total", "Who", "Note", "Big", "Year", "Next", "Flag", "Abs", "Neg"}
+        Dim names = {"ID", "Qty", "Total", "Who", "Note", "Big", "Year", "Next", "Flag", "Abs", "Neg", "Lacks", "Due"}
         Dim formulas = {"@GUID", "", "@Number([Qty] * 2; + 1)", "@Creator", "@Text(Hi@CR@there)", "@IF([Qty] > 5 ! @Text(big) ! @Text(small))",
-                        "@Year(2024-03-15)", "@AddMonth(2024-01-31, 1)", "@IF([Qty] = 3 ! @Text(yes) ! @Text(no))", "@Positive(@Number([Qty] - 10))", "@Negative([Qty])"}
+                        "@Year(2024-03-15)", "@AddMonth(2024-01-31, 1)", "@IF([Qty] = 3 ! @Text(yes) ! @Text(no))", "@Positive(@Number([Qty] - 10))", "@Negative([Qty])",
+                        "@IF([Qty] does not contain 9 ! @Text(lacks) ! @Text(has))", "@Anniversary(" & Date.Today.AddDays(1).AddYears(-3).ToShortDateString & ")"}
         Dim record(0, names.Length - 1) As Object
         For i = 0 To names.Length - 1 : record(0, i) = "" : Next
         record(0, 1) = "3"
@@ -57,7 +58,9 @@ Public Class DataRulesTests
         Assert.Matches("^[0-9A-F]{32}$", CStr(record(0, 0)))
         Assert.Equal({"3", "7", "alice", "Hi" & vbCrLf & "there", "small", "2024"}, Enumerable.Range(1, 6).Select(Function(i) CStr(record(0, i))))
         Assert.Equal(New Date(2024, 2, 29), CDate(record(0, 7)).Date)
-        Assert.Equal({"yes", "7", "-3"}, Enumerable.Range(8, 3).Select(Function(i) CStr(record(0, i))))
+        Assert.Equal({"yes", "7", "-3", "lacks"}, Enumerable.Range(8, 4).Select(Function(i) CStr(record(0, i))))
+        ' An anniversary still ahead this year moves to this year's date.
+        Assert.Equal(Date.Today.AddDays(1), CDate(record(0, 12)).Date)
 
         ' A second run keeps the GUID and the creator.
         Dim id = record(0, 0)
@@ -142,6 +145,30 @@ Public Class DataRulesTests
             Assert.True(AnyValidate.ValidateRequiredFields(grid, {"1", "0"}, {"Code", "Qty"}, True))
             Assert.Equal("Code#1", grid.Rows(0).Cells(0).Value)
         End Using
+
+        ' A row never filled in: its cells' Values are Nothing, and the rules treat them as empty.
+        Using grid As New DataGridView With {.ColumnCount = 3}
+            grid.Rows.Add()
+            Dim types = {"VARCHAR", "INT", "DATETIME"}
+            Using d As New Dialogs(Dialogs.Click("OK"))
+                Assert.False(AnyValidate.ValidateRequiredFields(grid, {"1", "0", "0"}, {"Code", "Qty", "Due"}))
+                Assert.Equal({"The field, 'Code, is a required field; please enter a value."}, d.Messages)
+            End Using
+            Assert.True(AnyValidate.ValidateDataTypes(grid, types, {"", "", ""}))
+            Assert.True(AnyValidate.ValidateDefaultValues(grid, {"", "", "2024-06-01"}, types))
+            Assert.True(AnyValidate.ValidateRequiredFields(grid, {"1", "0", "0"}, {"Code", "Qty", "Due"}, True))
+            Assert.True(AnyValidate.ValidateRangeValues(grid, {"", "1|10", ""}, types, {"", "", ""}, True))
+            Assert.Equal({"Code#1", 1.0, New Date(2024, 6, 1)}, Enumerable.Range(0, 3).Select(Function(i) grid.Rows(0).Cells(i).Value))
+        End Using
+
+        ' Silent range checks put an empty or unreadable number or date at its minimum.
+        Dim range = {"1|10", "2024-01-01|2024-12-31"}
+        Dim record(,) As Object = {{"", "soon"}}
+        Assert.True(AnyValidate.ValidateRangeValues(record, range, {"INT", "DATETIME"}, {"", ""}, True))
+        Assert.Equal({1.0, CDbl(New Date(2024, 1, 1).ToOADate)}, {CDbl(record(0, 0)), CDate(record(0, 1)).ToOADate})
+        text = "|"
+        Assert.True(AnyValidate.ValidateRangeValues(text, range, {"INT", "DATETIME"}, {"", ""}, True))
+        Assert.Equal("1|2024-01-01", text)
     End Sub
 
     <Fact>

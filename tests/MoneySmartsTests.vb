@@ -139,6 +139,7 @@ Public Class MoneySmartsTests
     <InlineData("0", "6", "1", "Please enter the Loan Amount.", "txtLoanAmt")>
     <InlineData("10000", "six", "1", "Please enter the Annual Interest Rate.", "txtIntRate")>
     <InlineData("10000", "6%", "", "Please enter the number of years for this loan.", "txtYears")>
+    <InlineData("10000", "6%", "0.01", "Please enter the number of years for this loan.", "txtYears")>
     Public Sub M2_InputChecksStopAtTheFirstBadField(amount As String, rate As String, years As String, message As String, focused As String)
         StartEvaluating()
         Fill("txtLoanAmt", amount, "txtIntRate", rate, "txtYears", years)

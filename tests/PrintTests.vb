@@ -57,15 +57,16 @@ Public Class PrintTests
     <InlineData("5|120|80|100|40", "max", "MAXIMUM 120.00")>
     <InlineData("5|0|3", "min", "MINIMUM 0.00")>
     <InlineData("-5|0|-3", "max", "MAXIMUM 0.00")>
-    Public Sub PrintArraySummaryTakesWideFiguresAndZeros(quantities As String, summary As String, expected As String)
+    <InlineData("5|0|3", "sum", "TOTAL 8.00", "N")>
+    Public Sub PrintArraySummaryTakesWideFiguresAndZeros(quantities As String, summary As String, expected As String, Optional item As String = "Item")
         Dim qty = quantities.Split("|"c)
         Dim data(qty.Length - 1, 1) As Object
         For i = 0 To qty.Length - 1
-            data(i, 0) = "Item" & i
+            data(i, 0) = item & i
             data(i, 1) = qty(i)
         Next
         Using answers As New Dialogs()
-            Dim shown = Lines(Printed.Pages(Sub() AnyPrint.PrintArray(data, "Item|Qty", "VARCHAR|INT", "Stock", True, summary, False)))
+            Dim shown = Lines(Printed.Pages(Sub() AnyPrint.PrintArray(data, item & "|Qty", "VARCHAR|INT", "Stock", True, summary, False)))
             Assert.Empty(answers.Messages)
             Assert.Equal(expected, shown(shown.Length - 2))
         End Using
@@ -130,12 +131,34 @@ Public Class PrintTests
             For i = 1 To 120
                 grid.Rows.Add("Person " & i, i.ToString)
             Next
-            Using document As New AnyPrintDVG(grid) With {.ReportTitle = "People", .FooterText = "Footer"}
+            ' The grid's own formatting, where no cell has a font of its own.
+            Using answers As New Dialogs(), document As New AnyPrintDVG(grid) With {.ReportTitle = "People", .FooterText = "Footer", .UseGridFormatting = True}
                 Dim preview As New Drawing.Printing.PreviewPrintController
                 document.PrintController = preview
                 document.Print()
                 Assert.Equal(3, preview.GetPreviewPageInfo().Length)
+                Assert.Empty(answers.Messages)
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintDataGridViewCompressedToPageKeepsRowsApart()
+        Using grid As New DataGridView With {.ColumnCount = 12, .AllowUserToAddRows = False}
+            For Each column As DataGridViewColumn In grid.Columns
+                column.Width = 150
+            Next
+            For i = 1 To 5
+                grid.Rows.Add(Enumerable.Range(0, 12).Select(Function(c) "Row" & i & "Col" & c).ToArray())
+            Next
+            Dim page = Printed.Pages(Sub() AnyPrint.PrintDataGridView(grid, "Wide", False, compressToPage:=True), boxes:=True)(0)
+            Dim words = Text.RegularExpressions.Regex.Matches(page, "yMin=""([\d.]+)"" xMax=""[\d.]+"" yMax=""([\d.]+)"">Row(\d)Col0<").Cast(Of Text.RegularExpressions.Match)().ToList()
+            Assert.Equal(5, words.Count)
+            ' Each row's text ends above the next row's top.
+            For i = 1 To 4
+                Assert.True(CDbl(words(i - 1).Groups(2).Value) <= CDbl(words(i).Groups(1).Value), "row " & i & ": " & words(i - 1).Value & " / " & words(i).Value)
+            Next
+            Assert.Contains(">Row5Col11<", page)
         End Using
     End Sub
 

@@ -63,11 +63,11 @@ Friend NotInheritable Class AnyDlg
 
 
     ''' <summary>
-    ''' This setter writes to the form caption, as DialogCaption does.
+    ''' The character that masks what is typed in the input box.
     ''' </summary>
     Public WriteOnly Property PasswordChar()
         Set(ByVal value)
-            Me.Text = value
+            txtInput.PasswordChar = value
         End Set
     End Property
 

@@ -51,7 +51,7 @@ Public NotInheritable Class AnyFormat
                         If IsNumeric(strDigits) Then
                             dig = Integer.Parse(strDigits)
 
-                        ElseIf strDigits = "t" Then
+                        ElseIf strDigits.ToLower = "t" Then
                             ' "number2t" means 2 decimals with negatives in parentheses. A
                             ' non-digit before the "t" makes Parse throw, and the original text is
                             ' returned.
@@ -71,7 +71,7 @@ Public NotInheritable Class AnyFormat
 
                         If IsNumeric(strDigits) Then
                             dig = Integer.Parse(strDigits)
-                        ElseIf strDigits = "t" Then
+                        ElseIf strDigits.ToLower = "t" Then
                             bParens = True
                             strDigits = formatTag.Substring(formatTag.Length - 2, 1)
                             dig = Integer.Parse(strDigits)

@@ -509,8 +509,7 @@ Public NotInheritable Class AnyFormulas
                 '@Anniversary - Update to next anniversary year
             Case formula.ToLower.StartsWith("@anniversary")
                 ' Moves the date's month and day into the current year and, if that day has
-                ' already passed, one year later. If it falls today or later this year, the field
-                ' keeps its current value.
+                ' already passed, one year later.
                 formula = CStr(RemoveFormulaTag(formula, "@anniversary"))
 
                 If formula.Length = 0 Then
@@ -530,6 +529,8 @@ Public NotInheritable Class AnyFormulas
                     If resultDate < Date.Today Then
                         'Add another year
                         resultStr = DateAdd(DateInterval.Year, 1.0, resultDate).ToString
+                    Else
+                        resultStr = resultDate.ToString
                     End If
                 End If
         End Select
@@ -680,13 +681,15 @@ Public NotInheritable Class AnyFormulas
     End Function
 
     ''' <summary>
-    ''' The exponent is rounded to a whole number by CInt, and zero or negative exponents give 1, so
-    ''' 2^-1 yields 1.
+    ''' A whole exponent multiplies the value that many times, and 0 gives 1; a negative or
+    ''' fractional one takes the power itself, so 2^-1 yields 0.5.
     ''' </summary>
     Private Shared Function GetExponentValue(ByVal value1 As Double, ByVal value2 As Double) As Double
         'Get value1 Exponted by Value2  ie) 3^2 = 9
         Dim i As Integer = 0
         Dim resultDbl As Double = 1.0
+
+        If value2 < 0 OrElse value2 <> Int(value2) Then Return value1 ^ value2
 
         'Multiply resultdbl by value1 value2 amount of times
         For i = 1 To CInt(value2)
@@ -730,12 +733,13 @@ Public NotInheritable Class AnyFormulas
             'Separate condition into two parts
             'Extract leftValue and operator & rightValue
             part1 = condition.Split(CType(" ", Char))
-            ' The condition is split on single spaces into left, operator and right. Quotes are
-            ' not removed, so both sides must be written alike. A condition with fewer than three
-            ' parts throws and the result is "".
+            ' The condition is split on single spaces into left, operator and right, where "DOES
+            ' NOT CONTAIN" takes three parts. Quotes are not removed, so both sides must be
+            ' written alike. A condition with fewer than three parts throws and the result is "".
             leftValue = part1(0)
             operator1 = part1(1).ToUpper
             rightValue = part1(2)
+            If operator1 = "DOES" AndAlso part1.Length > 4 Then operator1 = String.Join(" ", part1, 1, 3).ToUpper : rightValue = part1(4)
 
             'Set return variable to expression2 (negative) if the other condition cannot be met
             resultStr = expression2

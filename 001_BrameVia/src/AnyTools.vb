@@ -70,6 +70,7 @@ TryAgain:
                 ElseIf .DialogResult = System.Windows.Forms.DialogResult.Cancel Then
                     results = ""
                 End If
+                .Dispose()
             End With
 
         Catch ex As Exception

@@ -344,11 +344,16 @@ Partial Friend NotInheritable Class AnyToolsDlg
             ElseIf strOper = "+/-" Then
                 ' toggle the value of the current result:
                 'i.e., 5 -> -5 -> 5 becomes -5 -> 5 -> -5
+                Dim isPending As Boolean = myCalc.Status1 And Not myCalc.Status2
+                Dim pendingOper As String = myCalc.LastOper
                 myCalc.Results = CDbl(txtResults.Text)
                 myCalc.Status1 = True ' sets the initial value
                 myCalc.Status2 = True ' sets the second value
                 myCalc.LastOper = strOper
                 ShowCalculatedValue()
+                ' The sign is toggled once: a pending operator stays pending for "=", so
+                ' "12 + 5 +/- =" shows 7, and with none "=" keeps the value shown.
+                If isPending Then myCalc.Status2 = False : myCalc.LastOper = pendingOper Else myCalc.LastOper = ""
             ElseIf strOper = "%" Then
                 ' percent only applies after a multiplication
                 If myCalc.LastOper = "*" Then
@@ -493,7 +498,8 @@ Partial Friend NotInheritable Class AnyToolsDlg
 
         ' NUMBER YEARS of payments
         strTemp = txtYears.Text.Trim
-        If Not IsNumeric(strTemp) Then
+        ' Zero years would leave no payments to work out.
+        If Not IsNumeric(strTemp) OrElse CDbl(strTemp) = 0 Then
             Any.ShowErrorMessage("Please enter the number of years for this loan.")
             txtYears.Select()
             Exit Sub

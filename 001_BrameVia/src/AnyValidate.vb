@@ -137,9 +137,8 @@ Public NotInheritable Class AnyValidate
          ' 1 row or fewer the loop body does not run.
          For rowNum = 0 To dataGrid.RowCount - 2
             For fldNum = 0 To fldDefaultAry.GetUpperBound(0)
-               ' A cell whose Value is Nothing throws on ToString and stops the pass with False.
-               ' Rows already handled keep their defaults.
-               If fldDefaultAry(fldNum).Length > 0 AndAlso dataGrid.Rows(rowNum).Cells(fldNum).Value.ToString.Length = 0 Then
+               ' A cell whose Value is Nothing counts as empty and gets its default.
+               If fldDefaultAry(fldNum).Length > 0 AndAlso Convert.ToString(dataGrid.Rows(rowNum).Cells(fldNum).Value).Length = 0 Then
                   Select Case fldTypeAry(fldNum).ToUpper
                      Case TinyIntType, BigIntType, IntType, NumericType, FloatType, MoneyType
                         dataGrid.Rows(rowNum).Cells(fldNum).Value = Double.Parse(fldDefaultAry(fldNum))
@@ -249,7 +248,7 @@ Public NotInheritable Class AnyValidate
          ' placeholder uses rowNum + 1, so the first row checked gets "#1".
          For rowNum = 0 To dataGrid.Rows.Count - 2
             For fldNum = 0 To fldReqAry.GetUpperBound(0)
-               If fldReqAry(fldNum) = "1" AndAlso dataGrid.Rows(rowNum).Cells(fldNum).Value.ToString.Length = 0 Then
+               If fldReqAry(fldNum) = "1" AndAlso Convert.ToString(dataGrid.Rows(rowNum).Cells(fldNum).Value).Length = 0 Then
                   If Not isSilent Then
                      Any.ShowErrorMessage("The field, '" & fldNameAry(fldNum) & ", is a required field; please enter a value.")
                      isSuccessful = False
@@ -385,7 +384,7 @@ Public NotInheritable Class AnyValidate
             For fldNum = 0 To fldTypeAry.GetUpperBound(0)
                If fldFormulaAry(fldNum).Length = 0 Then
                   ' Assign cell value to variable since cast limited to primatives
-                  cellValue = dataGrid.Rows(rowNum).Cells(fldNum).Value.ToString
+                  cellValue = Convert.ToString(dataGrid.Rows(rowNum).Cells(fldNum).Value)
 
                   If cellValue.Length > 0 Then
                      Select Case fldTypeAry(fldNum).ToUpper
@@ -529,10 +528,8 @@ Public NotInheritable Class AnyValidate
                            Else
                               ' A value below the minimum becomes the minimum, and anything else
                               ' flagged becomes the maximum. With range "1|10", -3 becomes 1 and
-                              ' 15 becomes 10. An empty or non-numeric value is also flagged, and
-                              ' Double.Parse on it throws here, so the method returns False with
-                              ' earlier cells already changed.
-                              If Double.Parse(recordAry(rowNum, fldNum).ToString) < Double.Parse(rangeAry(0)) Then
+                              ' 15 becomes 10. An empty or non-numeric value becomes the minimum.
+                              If Not IsNumeric(recordAry(rowNum, fldNum)) OrElse Double.Parse(recordAry(rowNum, fldNum).ToString) < Double.Parse(rangeAry(0)) Then
                                  recordAry(rowNum, fldNum) = Double.Parse(rangeAry(0))
                               Else
                                  recordAry(rowNum, fldNum) = Double.Parse(rangeAry(1))
@@ -554,9 +551,8 @@ Public NotInheritable Class AnyValidate
                               isSuccessful = False
                               Exit Function
                            Else
-                              ' DateValue on an empty or non-date value throws here, so the method
-                              ' returns False with earlier values already changed.
-                              If DateValue(recordAry(rowNum, fldNum).ToString) < DateValue(rangeAry(0)) Then
+                              ' An empty or non-date value becomes the minimum.
+                              If Not IsDate(recordAry(rowNum, fldNum)) OrElse DateValue(recordAry(rowNum, fldNum).ToString) < DateValue(rangeAry(0)) Then
                                  recordAry(rowNum, fldNum) = DateValue(rangeAry(0))
                               Else
                                  recordAry(rowNum, fldNum) = DateValue(rangeAry(1))
@@ -628,7 +624,7 @@ Public NotInheritable Class AnyValidate
                   ' Assign cell value to variable since cast limited to primatives
                   rangeAry = fldRangeAry(fldNum).Split(_delimPipe)
                   isError = False
-                  cellValue = dataGrid.Rows(rowNum).Cells(fldNum).Value.ToString
+                  cellValue = Convert.ToString(dataGrid.Rows(rowNum).Cells(fldNum).Value)
 
                   Select Case fldTypeAry(fldNum).ToUpper
                      Case TinyIntType, BigIntType, IntType, NumericType, FloatType, MoneyType
@@ -646,7 +642,8 @@ Public NotInheritable Class AnyValidate
                               isSuccessful = False
                               Exit Function
                            Else
-                              If Double.Parse(cellValue) < Double.Parse(rangeAry(0)) Then
+                              ' An empty or non-numeric cell becomes the minimum.
+                              If Not IsNumeric(cellValue) OrElse Double.Parse(cellValue) < Double.Parse(rangeAry(0)) Then
                                  dataGrid.Rows(rowNum).Cells(fldNum).Value = Double.Parse(rangeAry(0))
                               Else
                                  dataGrid.Rows(rowNum).Cells(fldNum).Value = Double.Parse(rangeAry(1))
@@ -668,9 +665,8 @@ Public NotInheritable Class AnyValidate
                               isSuccessful = False
                               Exit Function
                            Else
-                              ' DateValue on an empty or non-date cell throws here, so the method
-                              ' returns False with earlier cells already changed.
-                              If DateValue(cellValue) < DateValue(rangeAry(0)) Then
+                              ' An empty or non-date cell becomes the minimum.
+                              If Not IsDate(cellValue) OrElse DateValue(cellValue) < DateValue(rangeAry(0)) Then
                                  dataGrid.Rows(rowNum).Cells(fldNum).Value = DateValue(rangeAry(0))
                               Else
                                  dataGrid.Rows(rowNum).Cells(fldNum).Value = DateValue(rangeAry(1))
@@ -754,7 +750,7 @@ Public NotInheritable Class AnyValidate
                            isSuccessful = False
                            Exit Try
                         Else
-                           If Double.Parse(delimRecAry(fldNum).ToString) < Double.Parse(rangeAry(0)) Then
+                           If Not IsNumeric(delimRecAry(fldNum)) OrElse Double.Parse(delimRecAry(fldNum).ToString) < Double.Parse(rangeAry(0)) Then
                               ' Unlike the array and grid overloads, the bound is written back as
                               ' the range text itself, not as a parsed Double.
                               delimRecAry(fldNum) = rangeAry(0)
@@ -778,9 +774,8 @@ Public NotInheritable Class AnyValidate
                            isSuccessful = False
                            Exit Try
                         Else
-                           ' DateValue on an empty or non-date value throws here, which ends the
-                           ' pass with False and leaves recordText unchanged.
-                           If DateValue(delimRecAry(fldNum).ToString) < DateValue(rangeAry(0)) Then
+                           ' An empty or non-date value becomes the minimum.
+                           If Not IsDate(delimRecAry(fldNum)) OrElse DateValue(delimRecAry(fldNum).ToString) < DateValue(rangeAry(0)) Then
                               delimRecAry(fldNum) = rangeAry(0)
                            Else
                               delimRecAry(fldNum) = rangeAry(1)

@@ -48,6 +48,7 @@ Public NotInheritable Class AnyPrint
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 rtnVal = printerSetupDlg.PrinterSettings
             End If
+            .Dispose()
 
         End With
 
@@ -250,6 +251,7 @@ Public NotInheritable Class AnyPrint
                 End If
 
                 .Dispose()
+                dataFont.Dispose()
 
             End With
 
@@ -279,6 +281,7 @@ Public NotInheritable Class AnyPrint
         Dim dgView As New Windows.Forms.DataGridView()
         ' FillDataGrid returns False after showing its own error, and nothing is printed then.
         If Not FillDataGrid(dgView, dataAry, firstLabelIndex, colsPerPage, rowsPerPage) Then
+            dgView.Dispose()
             Exit Sub
         End If
 
@@ -693,8 +696,9 @@ Public NotInheritable Class AnyPrint
 
             'Last - Create custom summary report
             summaryType = summaryType.ToLower
-            ' The label goes in the first column and is shortened when wider than it, e.g. width 5
-            ' turns "AVERAGE" into "AVG". It prints only if the first column is not numeric.
+            ' The label goes in the first column, and the longer labels are shortened when wider than
+            ' it, e.g. width 5 turns "AVERAGE" into "AVG". It prints only if the first column is not
+            ' numeric.
             Select Case summaryType
                 Case "sum"
                     summData = "TOTAL"
@@ -760,7 +764,8 @@ Public NotInheritable Class AnyPrint
                     Else
                         colData = ""
                         If x = 0 Then
-                            fieldLngth = widthAry(x) - summData.Length
+                            ' A label wider than its column takes the room it needs.
+                            fieldLngth = Math.Max(widthAry(x) - summData.Length, 0)
                             colData = colData.PadLeft(fieldLngth)
                             summData = summData & colData
                         Else

@@ -309,9 +309,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                     If fractionBestFit >= 1 Then
                         _gridFont = New Font(_saveGridFont.FontFamily,fractionBestFit, _
                             _saveGridFont.Style)
+                        ' Only the widths scale: the row heights follow the smaller font.
                         _xScale = _xScale * (_pageWidth/ _
-                            pageCols)
-                        _yScale = _yScale * (_pageWidth/ _
                             pageCols)
                     End If
                     pageCols=0
@@ -481,8 +480,10 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                             _rowHeight)
                         Dim myRegion As New Region(r)
                         ' Clipping to the cell stops text longer than the cell at its edge. The
-                        ' clip stays set for later drawing until replaced.
+                        ' clip stays set for later drawing until replaced, and holds its own copy
+                        ' of the region.
                         e.Graphics.Clip = myRegion
+                        myRegion.Dispose()
                         ' The last column's rectangle is narrowed by 1 px so its right border
                         ' falls inside the clip region and is drawn.
                         If col = _columnTo Then
@@ -533,8 +534,9 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                             ' An empty cell's Value is Nothing and prints blank.
                             printString = Convert.ToString(myRow.Cells(col).Value)
                             myFont = _gridFont 'reassign each cell
+                            ' The grid's formatting: the cell's font, else the one it inherits.
                             If _useGridFormatting Then myFont = _
-                                    myRow.Cells(col).Style.Font
+                                    myRow.Cells(col).InheritedStyle.Font
                             ' printString is passed ByRef and comes back with line breaks when it
                             ' wraps. The return is 0 when the text fits, so the base row height is
                             ' kept.
@@ -562,7 +564,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                         If _colWidths(col) > 0 And myRow.Cells.Count > col Then
                             printString = cellStrings(i)
                             myFont = _gridFont
-                            If _useGridFormatting Then myFont = myRow.Cells(col).Style.Font
+                            If _useGridFormatting Then myFont = myRow.Cells(col).InheritedStyle.Font
                             i += 1
 
                             'declare a rectangle
@@ -573,6 +575,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                                 _rowHeight)
                             Dim myRegion As New Region(r)
                             e.Graphics.Clip = myRegion
+                            myRegion.Dispose()
                             'Because the last column has no border here
                             ' we adjust for it
                             If col = _columnTo Or col = _dataGridView.Columns.Count - 1 Then
@@ -612,9 +615,6 @@ Public Class AnyPrintDVG : Inherits PrintDocument
             If _pageCount >= _pagesHigh * _pagesWide And _nextRowFrom < _dataGridView.Rows.Count Then _pagesHigh += 1
             If _pageCount >= _pagesHigh * _pagesWide Then
                 e.HasMorePages = False
-                If _compressToPage Then
-                    _gridFont = _saveGridFont
-                End If
             Else
                 e.HasMorePages = True
             End If
@@ -670,6 +670,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
 
                         Dim myRegion As New Region(r)
                         e.Graphics.Clip = myRegion
+                        myRegion.Dispose()
                         retValue = AdjustAlignment(Footer, r.Width, _
                             e.Graphics, horizAlign, myFont)
                         e.Graphics.DrawString(Footer, myFont, _
@@ -677,7 +678,10 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                             CSng(yStart))
                     End If
                 next
+                myFont.Dispose()
             End If 'Footer
+            ' The last page's footer, too, is drawn in the compressed font before it is restored.
+            If _compressToPage And Not e.HasMorePages Then _gridFont = _saveGridFont
             _rowHeight = saveRowHeight  
             Exit Sub
 

@@ -300,12 +300,15 @@ Public Class AnyPrintLabels
                     ' Clipping to the label rectangle stops long text from spilling into the
                     ' neighbouring label.
                     e.Graphics.Clip = Region
+                    ' The clip holds its own copy of the region.
+                    Region.Dispose()
                     'controllo allineamento testo
                     'control alignment
-                    XAdjust = AdjustAlignment(dgvRow.Cells(colInt).Value.ToString, CType(rField.Width, Integer), e.Graphics, CType(HorizontalAlignment.Left, HorizontalAlignment), _gridFont)
+                    ' An empty cell's Value is Nothing and prints blank.
+                    XAdjust = AdjustAlignment(Convert.ToString(dgvRow.Cells(colInt).Value), CType(rField.Width, Integer), e.Graphics, CType(HorizontalAlignment.Left, HorizontalAlignment), _gridFont)
                     'scrivo il dato della cella
                     'write data of cell
-                    e.Graphics.DrawString(dgvRow.Cells(colInt).Value.ToString, _gridFont, PrintBrush, CType(XHeaderOffset + XAdjust, Single), CType(YHeaderOffset, Single))
+                    e.Graphics.DrawString(Convert.ToString(dgvRow.Cells(colInt).Value), _gridFont, PrintBrush, CType(XHeaderOffset + XAdjust, Single), CType(YHeaderOffset, Single))
                     'aggiorno posiione orizzontale per prossima cella
                     'update horizontal position for next cell
                     XHeaderOffset += _colWidth
@@ -328,6 +331,7 @@ Public Class AnyPrintLabels
             ' False, so the job stops at this page.
             MessageBox.Show(Err.Message & vbCrLf & Err.ToString)
         End Try
+        PrintBrush.Dispose()
     End Sub
 
     ''' <summary>

@@ -308,6 +308,7 @@ Public Class fMain
             ' A fixed-width font keeps the space-padded report columns lined up.
             Dim prFont As New Font("Courier New", 9, FontStyle.Regular)
             GalteFen.AnyPrint.PrintText(_dataValue, True, prFont, False)
+            prFont.Dispose()
         End If
     End Sub
 
@@ -400,7 +401,8 @@ Public Class fMain
         Me.txtIntRate.Text = FormatPercent(_loanIntRate, 2)
 
         strAmount = txtYears.Text.Trim
-        If (IsValidNumber(strAmount, True) = False) Then
+        ' A term that rounds to no payments is refused too.
+        If (IsValidNumber(strAmount, True) = False OrElse CInt(CDbl(strAmount) * 12) = 0) Then
             Call ShowMessage("Please enter the number of years for this loan.", "error")
             Me.txtYears.Select()
             Return
