@@ -234,8 +234,6 @@ Public NotInheritable Class AnyPrint
                             rowCnt = rowCnt + 1
                             dgvRow = .Rows(rowCnt)
                             dgvRow.Cells(0).Value = ""
-                            ' The spacer needs a font too, as the grid's formatting is printed.
-                            dgvRow.Cells(0).Style.Font = documentFont
                         Next
 
                         .Columns(0).Width = CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - 5
