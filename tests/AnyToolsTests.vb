@@ -125,11 +125,14 @@ Public Class AnyToolsTests
     <InlineData("", "6", "1", "Please enter the Loan Amount.")>
     <InlineData("10000", "6", "1.5", "Please enter a full year value.")>
     <InlineData("10000", "6", "0", "Please enter the number of years for this loan.")>
+    <InlineData("10000", "6", "-1", "Please enter the number of years for this loan.")>
     Public Sub FinanceReportsABadField(amount As String, rate As String, years As String, message As String)
         Using d As New Dialogs(Sub(f)
                                    Dialogs.Named(Of TextBox)(f, "txtLoanAmt").Text = amount
                                    Dialogs.Named(Of TextBox)(f, "txtIntRate").Text = rate
                                    Dialogs.Named(Of TextBox)(f, "txtYears").Text = years
+                                   ' Should Calculate throw instead, OK still closes the dialog, so the test fails, not hangs.
+                                   Dialogs.Later(3000, f, Dialogs.Click("OK"))
                                    Press(f, "btnFinanceCalc")
                                    Dialogs.Click("OK")(f)
                                End Sub, Dialogs.Click("OK"))

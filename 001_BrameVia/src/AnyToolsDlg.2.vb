@@ -498,8 +498,8 @@ Partial Friend NotInheritable Class AnyToolsDlg
 
         ' NUMBER YEARS of payments
         strTemp = txtYears.Text.Trim
-        ' Zero years would leave no payments to work out.
-        If Not IsNumeric(strTemp) OrElse CDbl(strTemp) = 0 Then
+        ' Zero or fewer years would leave no payments to work out.
+        If Not IsNumeric(strTemp) OrElse CDbl(strTemp) <= 0 Then
             Any.ShowErrorMessage("Please enter the number of years for this loan.")
             txtYears.Select()
             Exit Sub
