@@ -72,7 +72,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M1_NewInstallShowsNoticeThenRegisterPromptAndEvaluates()
+    Public Sub NewInstallShowsNoticeThenRegisterPromptAndEvaluates()
         Dim d = Start(Dialogs.Click("OK"), Dialogs.Click("No"))
         Assert.StartsWith("You have 15 days remaining for evaluating MoneySmarts.", d.Messages(0))
         Assert.Equal("Do you have a License Key to enter at this time?", d.Messages(1))
@@ -81,7 +81,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M1_LaterRunCountsDaysLeftFromInstallDate()
+    Public Sub LaterRunCountsDaysLeftFromInstallDate()
         SetTrialDates(Date.Today.AddDays(-5))
         Dim d = Start(Dialogs.Click("No"), Dialogs.Click("OK"))
         Assert.StartsWith("You have 10 evaluation days remaining for MoneySmarts.", d.Messages(0))
@@ -90,7 +90,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M1_ExpiredTrialRefusesAndCloses()
+    Public Sub ExpiredTrialRefusesAndCloses()
         SetTrialDates(Date.Today.AddDays(-16))
         Dim d = Start(Dialogs.Click("No"), Dialogs.Click("OK"))
         Assert.StartsWith("This evaluation version has expired!", d.Messages(0))
@@ -99,7 +99,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M1_ClockTurnedBackRefusesAndCloses()
+    Public Sub ClockTurnedBackRefusesAndCloses()
         SetTrialDates(Date.Today.AddDays(-2), Date.Today.AddDays(3))
         Dim d = Start(Dialogs.Click("No"), Dialogs.Click("OK"))
         Assert.Contains("the system date has been changed", d.Messages(0))
@@ -107,14 +107,14 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M1_WrongKeyIsRejectedAndTrialGoesOn()
+    Public Sub WrongKeyIsRejectedAndTrialGoesOn()
         Dim d = Start(Dialogs.Click("OK"), Dialogs.Click("Yes"), Dialogs.Type("ABCD-1234"), Dialogs.Click("OK"), Dialogs.Type(""))
         Assert.StartsWith("This is an incorrect keycode;", d.Messages(3))
         Assert.Equal("MoneySmarts - Evaluation Version", _main.Text)
     End Sub
 
     <Fact>
-    Public Sub M2_LoansGivePaymentsAndAScheduleEndingAtZero()
+    Public Sub LoansGivePaymentsAndAScheduleEndingAtZero()
         StartEvaluating()
         Fill("txtLoanAmt", "10000", "txtIntRate", "6", "txtYears", "1")
         Press("btnLoanCalc")
@@ -140,7 +140,7 @@ Public Class MoneySmartsTests
     <InlineData("10000", "six", "1", "Please enter the Annual Interest Rate.", "txtIntRate")>
     <InlineData("10000", "6%", "", "Please enter the number of years for this loan.", "txtYears")>
     <InlineData("10000", "6%", "0.01", "Please enter the number of years for this loan.", "txtYears")>
-    Public Sub M2_InputChecksStopAtTheFirstBadField(amount As String, rate As String, years As String, message As String, focused As String)
+    Public Sub InputChecksStopAtTheFirstBadField(amount As String, rate As String, years As String, message As String, focused As String)
         StartEvaluating()
         Fill("txtLoanAmt", amount, "txtIntRate", rate, "txtYears", years)
         Dim d = Press("btnLoanCalc", Dialogs.Click("OK"))
@@ -150,7 +150,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M3_TimeGivesMonthsAndYears()
+    Public Sub TimeGivesMonthsAndYears()
         StartEvaluating()
         Press("btnTime")
         Fill("txtTimeAmount", "10000", "txtTimeIntRate", "6", "txtTimeMonthPymt", "500")
@@ -162,7 +162,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M4_SaveGivesTheMonthlyAmount()
+    Public Sub SaveGivesTheMonthlyAmount()
         StartEvaluating()
         Press("btnSave")
         Fill("txtSaveAmount", "12000", "txtSaveIntRate", "6", "txtSaveYears", "1")
@@ -173,7 +173,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M5_FutureGivesTheFutureValueAndAllowsZeroPresentValue()
+    Public Sub FutureGivesTheFutureValueAndAllowsZeroPresentValue()
         StartEvaluating()
         Press("btnFutureValue")
         Fill("txtFVPresentValue", "1000", "txtFVIntRate", "6", "txtFVYears", "1", "txtFVMonthlyAmt", "100")
@@ -185,7 +185,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M6_CopyPutsTheReportOnTheClipboardAndClearEmptiesThePanel()
+    Public Sub CopyPutsTheReportOnTheClipboardAndClearEmptiesThePanel()
         StartEvaluating()
         Press("btnSave")
         Fill("txtSaveAmount", "12000", "txtSaveIntRate", "6", "txtSaveYears", "1")
@@ -201,7 +201,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M7_PrintPreviewsTheLastReportInCourierNew()
+    Public Sub PrintPreviewsTheLastReportInCourierNew()
         StartEvaluating()
         Assert.Empty(Press("btnPrint").Messages)
         Fill("txtLoanAmt", "10000", "txtIntRate", "6", "txtYears", "1")
@@ -215,7 +215,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M8_HelpShowsHelpTxtFromTheCurrentFolder()
+    Public Sub HelpShowsHelpTxtFromTheCurrentFolder()
         StartEvaluating()
         Environment.CurrentDirectory = IO.Path.GetTempPath()
         Assert.Empty(Press("btnHelp").Messages)
@@ -229,7 +229,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M9_AboutBoxAdminEntryMakesKeyCodes()
+    Public Sub AboutBoxAdminEntryMakesKeyCodes()
         StartEvaluating()
         Dim version As String = ""
         ' One queue of answers, in the order the dialogs open: the About box, whose hidden label is
@@ -249,7 +249,7 @@ Public Class MoneySmartsTests
     End Sub
 
     <Fact>
-    Public Sub M10_CloseThanksTheEvaluatorAndEnds()
+    Public Sub CloseThanksTheEvaluatorAndEnds()
         StartEvaluating()
         Dim d = Press("btnClose", Dialogs.Click("OK"))
         Assert.StartsWith("Thank you for evaluating MoneySmarts.", d.Messages(0))
