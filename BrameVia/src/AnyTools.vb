@@ -33,7 +33,6 @@ Public Class AnyTools
         'Assumes: toolType indicates the dialog type desired; toolValues is of the appropriate data type.
 
         Dim dlg As AnyToolsDlg
-        Dim done As Boolean
         Dim results As String = ""
 
         Try
@@ -148,7 +147,7 @@ TryAgain:
         ' unchanged rather than being replaced by the current time.
         If currentTime.Length > 0 Then
             If IsDate(currentTime) = False Then
-                currentTime = CStr(System.DateTime.Now.ToShortTimeString)
+                currentTime = System.DateTime.Now.ToShortTimeString
             End If
         Else
             currentTime = System.DateTime.Now.ToShortTimeString

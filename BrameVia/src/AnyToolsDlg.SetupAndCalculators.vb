@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class AnyToolsDlg
         Dim strNum As String = ""
         Dim intNum As Integer = 0
         '   Get the number/decimal pressed
-        strNum = CStr(sender.ToString)
+        strNum = sender.ToString
 
         ' extract the Number
         strNum = strNum.Substring(strNum.Length - 1)
@@ -289,7 +289,7 @@ Partial Friend NotInheritable Class AnyToolsDlg
         Try
 
             ' Get the Operator pressed
-            strOper = CStr(sender.ToString)
+            strOper = sender.ToString
             ' Takes the caption after "Text:", for example "+/-". If the marker is missing,
             ' strOper stays the whole string and falls through to EnterOperator.
             strAry = strOper.Split(New String() {"Text:"}, StringSplitOptions.None)
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class AnyToolsDlg
         intYears = CInt(txtYears.Text)
 
         ' calculate the TOTAL Payments since the Term Rate already includes years.
-        intNumPayments = CInt(intYears * 12)
+        intNumPayments = intYears * 12
 
         ' Calculate the Monthly Payment amount 
         dblPayment = Pmt(dblIntAmt / 12, intNumPayments, -dblLoanAmt)

@@ -1219,14 +1219,12 @@ Public Class BizDsn
     Public Function ValidateDefaultValues(ByRef recordAry As Object(,)) As Boolean
         ' The default values and types are passed by field position, matching the columns of
         ' recordAry.
-        Dim retval As Boolean = AnyValidate.ValidateDefaultValues(recordAry, _fldDefaultAry, _fldTypeAry)
-        Return retval
+        Return AnyValidate.ValidateDefaultValues(recordAry, _fldDefaultAry, _fldTypeAry)
     End Function
 
     ' This routine includes the datagridview option for batch processing on incoming data
     Public Function ValidateDefaultValues(ByRef dataGrid As DataGridView) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateDefaultValues(dataGrid, _fldDefaultAry, _fldTypeAry)
-        Return retval
+        Return AnyValidate.ValidateDefaultValues(dataGrid, _fldDefaultAry, _fldTypeAry)
     End Function
 
     ' This routine includes the delimited string attached to a Tag box
@@ -1245,67 +1243,56 @@ Public Class BizDsn
 
     ' Examine the incoming array for required fields.
     Public Function ValidateRequiredFields(ByRef recordAry As Object(,)) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateRequiredFields(recordAry, _fldReqAry, _fldNameAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateRequiredFields(recordAry, _fldReqAry, _fldNameAry, runQuietly)
     End Function
 
     ' This routine includes the datagridview option for batch processing on incoming data
     Public Function ValidateRequiredFields(ByRef dataGrid As DataGridView) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateRequiredFields(dataGrid, _fldReqAry, _fldNameAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateRequiredFields(dataGrid, _fldReqAry, _fldNameAry, runQuietly)
     End Function
     ' This routine includes the delimited string attached to a Tag box
     Public Function ValidateRequiredFields(ByRef recordText As String) As Boolean
-        Dim retVal As Boolean = AnyValidate.ValidateRequiredFields(recordText, _fldReqAry, _fldNameAry, runQuietly)
-        Return retVal
+        Return AnyValidate.ValidateRequiredFields(recordText, _fldReqAry, _fldNameAry, runQuietly)
     End Function
     ' Examine the incoming array for valid data types.
     Public Function ValidateDataTypes(ByRef recordAry As Object(,)) As Boolean
 
-        Dim retval As Boolean = AnyValidate.ValidateDataTypes(recordAry, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateDataTypes(recordAry, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
 
     ' This routine includes the datagridview option for batch processing on incoming data
     Public Function ValidateDataTypes(ByRef dataGrid As DataGridView) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateDataTypes(dataGrid, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateDataTypes(dataGrid, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
 
     ' This routine includes the delimited string attached to a Tag box
     Public Function ValidateDataTypes(ByRef recordText As String) As Boolean
-        Dim retVal As Boolean = AnyValidate.ValidateDataTypes(recordText, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retVal
+        Return AnyValidate.ValidateDataTypes(recordText, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
     ' Examine the incoming array for values within the allowed ranges.
     Public Function ValidateRangeValues(ByRef recordAry As Object(,)) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateRangeValues(recordAry, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateRangeValues(recordAry, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
     ' This routine includes the datagridview option for batch processing on incoming data
     Public Function ValidateRangeValues(ByRef dataGrid As DataGridView) As Boolean
-        Dim retval As Boolean = AnyValidate.ValidateRangeValues(dataGrid, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retval
+        Return AnyValidate.ValidateRangeValues(dataGrid, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
     ' This routine includes the delimited string attached to a Tag box
     Public Function ValidateRangeValues(ByRef recordText As String) As Boolean
-        Dim retVal As Boolean = AnyValidate.ValidateRangeValues(recordText, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
-        Return retVal
+        Return AnyValidate.ValidateRangeValues(recordText, _fldRangeAry, _fldTypeAry, _fldFormulaAry, runQuietly)
     End Function
     Public Function UpdateFormulas(ByRef recordAry As Object(,)) As Boolean
         ' find all of the fields that have a formula based on the field names in the formulas themselves.
         ' run the formulas and assign the values to the appropriate fields.
 
         AnyFormulas.CurrentUserID = Me._userID
-        Dim retVal As Boolean = AnyFormulas.UpdateFormulas(recordAry, _fldFormulaAry, _fldNameAry, _connectionString, runQuietly)
-        Return retVal
+        Return AnyFormulas.UpdateFormulas(recordAry, _fldFormulaAry, _fldNameAry, _connectionString, runQuietly)
     End Function
 
     ' This routine includes the datagridview option for batch processing on incoming data
     Public Function UpdateFormulas(ByRef dataGrid As DataGridView) As Boolean
         AnyFormulas.CurrentUserID = Me._userID
-        Dim retVal As Boolean = AnyFormulas.UpdateFormulas(dataGrid, _fldFormulaAry, _fldNameAry, _connectionString, runQuietly)
-        Return retVal
+        Return AnyFormulas.UpdateFormulas(dataGrid, _fldFormulaAry, _fldNameAry, _connectionString, runQuietly)
     End Function
     ' This routine includes the delimited string attached to a Tag box
     Public Function UpdateFormulas(ByRef recordText As String) As Boolean

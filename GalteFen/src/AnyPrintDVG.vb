@@ -332,7 +332,7 @@ Public Class AnyPrintDVG : Inherits PrintDocument
                             'Column still fits on the page
                             ' we are still computing columns for this page
                             ' update the page variables
-                            copyColEnd(CInt(_pagesWide)) = col   'set last column to the counter
+                            copyColEnd(_pagesWide) = col   'set last column to the counter
                         Else
                             'Column doesn't fit on page
                             ' so we add a page and reset the page variables
@@ -346,8 +346,8 @@ Public Class AnyPrintDVG : Inherits PrintDocument
 
                             'add a new element to the page
                             ' offset variables
-                            copyColStart(CInt(_pagesWide)) = col
-                            copyColEnd(CInt(_pagesWide)) = col
+                            copyColStart(_pagesWide) = col
+                            copyColEnd(_pagesWide) = col
                         End If
                     End If
                 Next

@@ -305,7 +305,7 @@ Public Class AnyPrintLabels
                     'controllo allineamento testo
                     'control alignment
                     ' An empty cell's Value is Nothing and prints blank.
-                    XAdjust = AdjustAlignment(Convert.ToString(dgvRow.Cells(colInt).Value), CType(rField.Width, Integer), e.Graphics, CType(HorizontalAlignment.Left, HorizontalAlignment), _gridFont)
+                    XAdjust = AdjustAlignment(Convert.ToString(dgvRow.Cells(colInt).Value), rField.Width, e.Graphics, HorizontalAlignment.Left, _gridFont)
                     'scrivo il dato della cella
                     'write data of cell
                     e.Graphics.DrawString(Convert.ToString(dgvRow.Cells(colInt).Value), _gridFont, PrintBrush, CType(XHeaderOffset + XAdjust, Single), CType(YHeaderOffset, Single))
