@@ -102,7 +102,6 @@ TryAgain:
         '                   ""                   "Current System Date"
         'Assumes: currentDate may be good or bad.
 
-        Const TOOLS_CALENDAR As Integer = 1
         Dim results As String = ""
 
         ' Empty or unparseable input falls back to today's short date in the current culture, so

@@ -64,10 +64,10 @@ Public NotInheritable Class AnyPrint
     Public Shared Sub PrintDataGridView(ByRef dgView As Windows.Forms.DataGridView, ByVal reportTitle As String, ByVal showPrintPreview As Boolean, Optional ByVal titleFont As Font = Nothing, Optional ByVal gridFont As Font = Nothing, Optional ByVal repeatTitle As Boolean = False, Optional ByVal compressToPage As Boolean = False, Optional ByVal repeatColumnHeadings As Boolean = True, Optional ByVal printGridlines As Boolean = True, Optional ByVal showPrintSetup As Boolean = False, Optional footerText As String = "")
 
         dbViewPrt = New GalteFen.AnyPrintDVG(dgView)
-        Dim currentPrtSetttings As System.Drawing.Printing.PrinterSettings = dbViewPrt.PrinterSettings
+        Dim currentPrtSettings As System.Drawing.Printing.PrinterSettings = dbViewPrt.PrinterSettings
 
         If showPrintSetup Then
-            currentPrtSetttings = ShowPrintSetupDialog(currentPrtSetttings)
+            currentPrtSettings = ShowPrintSetupDialog(currentPrtSettings)
         End If
 
 
@@ -92,7 +92,7 @@ Public NotInheritable Class AnyPrint
             .PrintGridLines = printGridlines
 
             ' Assigned after the dialog so the chosen printer applies to this print.
-            .PrinterSettings = currentPrtSetttings
+            .PrinterSettings = currentPrtSettings
 
             If showPrintPreview = True Then
                 .PrintPreview()
@@ -123,7 +123,7 @@ Public NotInheritable Class AnyPrint
         Dim dataAry As String()
         Dim j As Integer
 
-        Dim currentPrtSetttings As System.Drawing.Printing.PrinterSettings = dbViewPrt.PrinterSettings
+        Dim currentPrtSettings As System.Drawing.Printing.PrinterSettings = dbViewPrt.PrinterSettings
 
         ' e.g. "Order_No|Status" with "1042|Open" gives "Order No:" beside "1042" and "Status:"
         ' beside "Open" in format 0.
@@ -134,7 +134,7 @@ Public NotInheritable Class AnyPrint
         j = 0
 
         If showPrintSetup Then
-            currentPrtSetttings = ShowPrintSetupDialog(currentPrtSetttings)
+            currentPrtSettings = ShowPrintSetupDialog(currentPrtSettings)
         End If
 
         Try
@@ -165,7 +165,7 @@ Public NotInheritable Class AnyPrint
                 .CompressToPage = False
                 .RepeatColumnHeadings = False
                 .PrintGridLines = False
-                .PrinterSettings = currentPrtSetttings
+                .PrinterSettings = currentPrtSettings
 
                 'Don't change fonts if formatting in grid  #######################
                 .UseGridFormatting = True
@@ -203,7 +203,7 @@ Public NotInheritable Class AnyPrint
                         ' The value column takes the rest of the paper width within the margins, in
                         ' hundredths of an inch taken as 96 DPI screen pixels, e.g. (850 - 100 - 100)
                         ' * 0.96 - 150 label column - 5 = 469. (PrintableArea is empty under Mono.)
-                        .Columns(1).Width = (CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - .Columns(0).Width) - 5
+                        .Columns(1).Width = (CInt((currentPrtSettings.DefaultPageSettings.PaperSize.Width - currentPrtSettings.DefaultPageSettings.Margins.Left - currentPrtSettings.DefaultPageSettings.Margins.Right) * 0.96) - .Columns(0).Width) - 5
                         ' Rows are resized after the widths are set so wrapped values get their
                         ' full height.
                         .AutoResizeRows()
@@ -217,7 +217,7 @@ Public NotInheritable Class AnyPrint
                         .Rows.Add((ary.GetUpperBound(0) + 1) * 3)
                         'Add data to each row', ################################################
                         .Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.TopLeft
-                        .Columns(0).Width = CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - 5
+                        .Columns(0).Width = CInt((currentPrtSettings.DefaultPageSettings.PaperSize.Width - currentPrtSettings.DefaultPageSettings.Margins.Left - currentPrtSettings.DefaultPageSettings.Margins.Right) * 0.96) - 5
 
                         Dim dgvRow As Windows.Forms.DataGridViewRow = Nothing
                         For j = 0 To ary.GetUpperBound(0)
@@ -236,7 +236,7 @@ Public NotInheritable Class AnyPrint
                             dgvRow.Cells(0).Value = ""
                         Next
 
-                        .Columns(0).Width = CInt((currentPrtSetttings.DefaultPageSettings.PaperSize.Width - currentPrtSetttings.DefaultPageSettings.Margins.Left - currentPrtSetttings.DefaultPageSettings.Margins.Right) * 0.96) - 5
+                        .Columns(0).Width = CInt((currentPrtSettings.DefaultPageSettings.PaperSize.Width - currentPrtSettings.DefaultPageSettings.Margins.Left - currentPrtSettings.DefaultPageSettings.Margins.Right) * 0.96) - 5
                         .AutoResizeRows()
 
                     End If
@@ -483,13 +483,13 @@ Public NotInheritable Class AnyPrint
 
         txtPrt = New GalteFen.AnyPrintTxt(textData)
 
-        Dim currentPrtSetttings As System.Drawing.Printing.PrinterSettings = txtPrt.PrinterSettings
+        Dim currentPrtSettings As System.Drawing.Printing.PrinterSettings = txtPrt.PrinterSettings
 
         With txtPrt
 
             If showPrintSetup Then
-                currentPrtSetttings = ShowPrintSetupDialog(currentPrtSetttings)
-                .PrinterSettings = currentPrtSetttings
+                currentPrtSettings = ShowPrintSetupDialog(currentPrtSettings)
+                .PrinterSettings = currentPrtSettings
             End If
 
 
